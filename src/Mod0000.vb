@@ -149,6 +149,7 @@ Module Mod0000
                 Application.Exit()
                 Exit Sub
             End If
+            Application.Run(Frm0000MAIN)
         Catch ex As Exception
             M_Msg("Cその他", ex.ToString() & vbNewLine & "起動に失敗しました。" & vbNewLine & "アプリケーションを終了します。", "")
             Application.Exit()
