@@ -26,6 +26,7 @@ Module TestRunner
         For Each t As Type In GetType(TestRunner).Assembly.GetTypes()
             If Not t.Name.EndsWith("Tests") Then Continue For
             For Each m As MethodInfo In t.GetMethods(BindingFlags.Public Or BindingFlags.Static Or BindingFlags.DeclaredOnly)
+                If m.GetParameters().Length > 0 Then Continue For
                 If args.Length > 0 AndAlso Not args.Any(Function(a) m.Name.Contains(a)) Then Continue For
                 Try
                     FreshStart()
@@ -94,9 +95,22 @@ Module TestRunner
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
 
+    ''' <summary>Runs body without the main window, answering the dialogs it opens.</summary>
+    Sub WithDialogs(ByVal body As Action)
+        Dim closer As New Timer With {.Interval = 50}
+        AddHandler closer.Tick, Sub() AnswerDialogs(Nothing)
+        closer.Start()
+        Try
+            body()
+        Finally
+            closer.Stop()
+            closer.Dispose()
+        End Try
+    End Sub
+
     Private Sub AnswerDialogs(ByVal main As Form)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f Is main OrElse Not f.Visible OrElse Not f.Modal Then Continue For
+            If f Is main OrElse Not f.Visible OrElse Not (f.Modal OrElse TypeOf f Is Frm0030CANCEL) Then Continue For
             If f.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 Dim wanted As String = If(Answers.Count > 0, Answers.Dequeue(), Nothing)
@@ -109,6 +123,16 @@ Module TestRunner
             End If
         Next
     End Sub
+
+    ''' <summary>Clicks the button with that caption in a dialog.</summary>
+    Sub Press(ByVal dialog As Form, ByVal caption As String)
+        Controls(dialog).OfType(Of Button)().First(Function(b) b.Text = caption).PerformClick()
+    End Sub
+
+    ''' <summary>The file name box of an open or save dialog.</summary>
+    Function FileNameBox(ByVal dialog As Form) As ComboBox
+        Return Controls(dialog).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList)
+    End Function
 
     ''' <summary>Every control under a parent, depth first.</summary>
     Function Controls(ByVal parent As Control) As IEnumerable(Of Control)
