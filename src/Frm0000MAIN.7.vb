@@ -187,6 +187,7 @@ Partial Public Class Frm0000MAIN
 
             ' The selection follows the moved row, so repeated clicks keep moving the same entry.
             Dgv.Item(Dgv.SelectedCells(0).ColumnIndex, Dgv.SelectedCells(0).RowIndex - 1).Selected = True
+            Call C_XML_Write_パターン()
         End If
 
         Pflg処理 = False
@@ -215,6 +216,7 @@ Partial Public Class Frm0000MAIN
             Dgv.Item(2, Dgv.SelectedCells(0).RowIndex).Value = w(2)
 
             Dgv.Item(Dgv.SelectedCells(0).ColumnIndex, Dgv.SelectedCells(0).RowIndex + 1).Selected = True
+            Call C_XML_Write_パターン()
         End If
 
         Pflg処理 = False

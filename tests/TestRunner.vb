@@ -49,6 +49,7 @@ Module TestRunner
         For Each f As String In Directory.GetFiles(Application.StartupPath, PTstrAPPN & "*.xml")
             File.Delete(f)
         Next
+        If Directory.Exists(PTstrAPPF & PTstrBKUP) Then Directory.Delete(PTstrAPPF & PTstrBKUP, True)
         StrSettings = Nothing
         StrPTs = Nothing
         PstrFile = Nothing
