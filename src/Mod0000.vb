@@ -1556,9 +1556,11 @@ Module Mod0000
         Dim Str置換前 As String = m.Value
 
         ' If the rest of the match has an uppercase letter, it is lowered; otherwise it is raised.
-        ' The first character is always kept. For example, "HELLO" becomes "Hello" and " h"
-        ' becomes " H".
-        If Regex.IsMatch(Mid(Str置換前, 2), "[A-ZＡ-Ｚ]", RegexOptions.Multiline) Then
+        ' The first character is kept unless it is the whole match, a letter at line start. For
+        ' example, "HELLO" becomes "Hello", " h" becomes " H" and "h" at line start becomes "H".
+        If Str置換前.Length = 1 Then
+            Str置換前 = Str置換前.ToUpper
+        ElseIf Regex.IsMatch(Mid(Str置換前, 2), "[A-ZＡ-Ｚ]", RegexOptions.Multiline) Then
             Str置換前 = Left(Str置換前, 1) & Mid(Str置換前, 2).ToLower
         Else
             Str置換前 = Left(Str置換前, 1) & Mid(Str置換前, 2).ToUpper

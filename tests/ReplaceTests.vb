@@ -62,12 +62,7 @@ Module ReplaceTests
                      frm.TabMAIN.SelectedIndex = 2
                      Dim grid As DataGridView = frm.Dgvパターン
                      For Each pair As String() In {New String() {"b", "c"}, New String() {"a", "b"}, New String() {"c", "X"}}
-                         grid.Rows.Add()
-                         Dim row As Integer = grid.Rows.Count - 2
-                         grid.CurrentCell = grid(1, row)
-                         grid(1, row).Value = pair(0)
-                         grid.CurrentCell = grid(2, row)
-                         grid(2, row).Value = pair(1)
+                         AddPattern(grid, True, pair(0), pair(1))
                      Next
                      grid.CurrentCell = grid(0, 2)
                      GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, New Object() {New DataGridViewCellEventArgs(0, 2)})
@@ -98,6 +93,17 @@ Module ReplaceTests
                      Raise(frm.Cmb履歴対象, "OnKeyDown", New KeyEventArgs(Keys.Delete))
                      AreEqual("foo", String.Join(",", frm.Cmb履歴対象.Items.Cast(Of String)()), "Delete removes the entry")
                  End Sub)
+    End Sub
+
+    ''' <summary>Adds a pattern row as typing into the grid's new row does, one cell at a time.</summary>
+    Friend Sub AddPattern(ByVal grid As DataGridView, ByVal enabled As Boolean, ByVal target As String, ByVal replacement As String)
+        grid.Rows.Add()
+        Dim row As Integer = grid.Rows.Count - 2
+        Dim values As Object() = {enabled, target, replacement}
+        For col As Integer = 0 To 2
+            grid.CurrentCell = grid(col, row)
+            grid(col, row).Value = values(col)
+        Next
     End Sub
 
 End Module

@@ -50,6 +50,8 @@ Module TestRunner
             File.Delete(f)
         Next
         If Directory.Exists(PTstrAPPF & PTstrBKUP) Then Directory.Delete(PTstrAPPF & PTstrBKUP, True)
+        My.Forms.Frm0000MAIN = Nothing
+        My.Forms.Frm9000SETTING = Nothing
         StrSettings = Nothing
         StrPTs = Nothing
         PstrFile = Nothing
