@@ -37,11 +37,10 @@ Module PreviewTests
         File.WriteAllText(a, "one" & vbLf & "two one")
         File.WriteAllText(b, "nothing")
         WriteSettings()
-        DialogHandler = Function(f)
+        DialogHandler = Sub(f)
                             FileNameBox(f).Text = csv
                             Press(f, "Save")
-                            Return True
-                        End Function
+                        End Sub
         WithMain(Sub(frm)
                      frm.S_Lsv対象_Add(a, True)
                      frm.S_Lsv対象_Add(b, True)
@@ -65,13 +64,12 @@ Module PreviewTests
         File.WriteAllText(a, String.Join(vbLf, Enumerable.Repeat("x x x x x x x x x x", 2000)))
         WriteSettings()
         Dim cancelled As Boolean = False
-        DialogHandler = Function(f)
+        DialogHandler = Sub(f)
                             If TypeOf f Is Frm0030CANCEL AndAlso Not cancelled Then
                                 cancelled = True
                                 Press(f, "キャンセル")
                             End If
-                            Return True
-                        End Function
+                        End Sub
         WithMain(Sub(frm)
                      frm.S_Lsv対象_Add(a, True)
                      frm.Txt対象.Text = "x"

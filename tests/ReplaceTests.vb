@@ -12,13 +12,12 @@ Module ReplaceTests
         File.WriteAllText(b, "a cat")
         WriteSettings()
         Dim shown As New List(Of String)
-        DialogHandler = Function(f)
+        DialogHandler = Sub(f)
                             Dim check As Frm0020CHECK = TryCast(f, Frm0020CHECK)
-                            If check Is Nothing Then Return False
+                            If check Is Nothing Then Return
                             shown.Add(check.Rxt前.Text & " => " & check.Rxt後.Text)
                             If shown.Count = 1 Then check.Btn置換YES.PerformClick() Else check.Btn置換NO.PerformClick()
-                            Return True
-                        End Function
+                        End Sub
         WithMain(Sub(frm)
                      frm.S_Lsv対象_Add(a, True)
                      frm.S_Lsv対象_Add(b, True)

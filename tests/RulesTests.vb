@@ -191,12 +191,11 @@ Module RulesTests
         File.WriteAllText(a, "one, one" & vbLf & "two")
         WriteSettings()
         Dim names As New Queue(Of String)
-        DialogHandler = Function(f)
-                            If names.Count = 0 Then Return False
+        DialogHandler = Sub(f)
+                            If names.Count = 0 Then Return
                             FileNameBox(f).Text = names.Dequeue()
                             Press(f, "Save")
-                            Return True
-                        End Function
+                        End Sub
         Dim outputs As New List(Of String)
         WithMain(Sub(frm)
                      frm.S_Lsv対象_Add(a, True)

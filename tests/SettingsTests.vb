@@ -28,16 +28,15 @@ Module SettingsTests
     Public Sub SettingsDialogSavesExtensionsAndBackupMode()
         WriteSettings()
         Dim done As Boolean = False
-        DialogHandler = Function(f)
+        DialogHandler = Sub(f)
                             Dim setting As Frm9000SETTING = TryCast(f, Frm9000SETTING)
-                            If setting Is Nothing OrElse done Then Return False
+                            If setting Is Nothing OrElse done Then Return
                             done = True
                             setting.Txt拡張子.Text = "dat"
                             setting.Btn拡張子追加.PerformClick()
                             setting.Rdbバックアップ2.Checked = True
                             setting.OK_Button.PerformClick()
-                            Return True
-                        End Function
+                        End Sub
         WithMain(Sub(frm)
                      frm.Tsm設定.PerformClick()
                      Assert(F_拡張子_CHECK("x.DAT") = 0, "new extension takes effect")
@@ -86,13 +85,12 @@ Module SettingsTests
     Public Sub VersionDialogShowsNameAndVersion()
         WriteSettings()
         Dim shown As String = Nothing
-        DialogHandler = Function(f)
+        DialogHandler = Sub(f)
                             Dim ver As Frm9010VER = TryCast(f, Frm9010VER)
-                            If ver Is Nothing Then Return False
+                            If ver Is Nothing Then Return
                             shown = ver.Lblプログラム名.Text & " " & ver.Lblバージョン.Text
                             ver.BtnOK.PerformClick()
-                            Return True
-                        End Function
+                        End Sub
         WithMain(Sub(frm) frm.Tsmバージョン情報.PerformClick())
         AreEqual(PTstrAPPN & " Version " & Application.ProductVersion, shown, "name and version")
     End Sub

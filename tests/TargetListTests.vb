@@ -9,11 +9,10 @@ Module TargetListTests
         File.WriteAllText(Path.Combine(dir, "a.txt"), "a")
         File.WriteAllText(Path.Combine(dir, "b.dat"), "b")
         WriteSettings("フォルダパス", dir)
-        DialogHandler = Function(f)
+        DialogHandler = Sub(f)
                             FileNameBox(f).Text = """a.txt"" ""b.dat"""
                             Press(f, "Open")
-                            Return True
-                        End Function
+                        End Sub
         WithMain(Sub(frm)
                      frm.Tsmファイル追加.PerformClick()
                      AreEqual(1, frm.Lsv対象.Items.Count, "files added")
@@ -29,10 +28,9 @@ Module TargetListTests
         File.WriteAllText(Path.Combine(dir, "sub", "b.txt"), "b")
         File.WriteAllText(Path.Combine(dir, "sub", "c.bin"), "c")
         WriteSettings("フォルダパス", dir, "対象追加", "False")
-        DialogHandler = Function(f)
+        DialogHandler = Sub(f)
                             Press(f, "OK")
-                            Return True
-                        End Function
+                        End Sub
         WithMain(Sub(frm)
                      frm.Tsmフォルダ追加.PerformClick()
                      AreEqual(3, frm.Lsv対象.Items.Count, "files below the folder, filter off")

@@ -11,8 +11,8 @@ Module TestRunner
     Public Messages As New List(Of String)
     ''' <summary>Button captions to press in the next message boxes; OK/Yes is pressed when empty.</summary>
     Public Answers As New Queue(Of String)
-    ''' <summary>Handles a modal form other than a message box; returns True once it has dealt with it.</summary>
-    Public DialogHandler As Func(Of Form, Boolean)
+    ''' <summary>Handles a modal form other than a message box, and the cancel window.</summary>
+    Public DialogHandler As Action(Of Form)
 
     Sub Main(ByVal args As String())
         ' Any web request the start makes is sent to a closed loopback port, so it fails at once.
@@ -79,8 +79,6 @@ Module TestRunner
     Sub WithMain(ByVal body As Action(Of Frm0000MAIN))
         Dim frm As Frm0000MAIN = My.Forms.Frm0000MAIN
         Dim err As Exception = Nothing
-        Dim closer As New Timer With {.Interval = 50}
-        AddHandler closer.Tick, Sub() AnswerDialogs(frm)
         AddHandler frm.Shown, Sub()
                                   frm.BeginInvoke(New MethodInvoker(Sub()
                                                                         Try
@@ -91,17 +89,14 @@ Module TestRunner
                                                                         frm.Close()
                                                                     End Sub))
                               End Sub
-        closer.Start()
-        Mod0000.Main()
-        closer.Stop()
-        closer.Dispose()
+        WithDialogs(AddressOf Mod0000.Main, frm)
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
 
-    ''' <summary>Runs body without the main window, answering the dialogs it opens.</summary>
-    Sub WithDialogs(ByVal body As Action)
+    ''' <summary>Runs body, answering the dialogs it opens other than the main window.</summary>
+    Sub WithDialogs(ByVal body As Action, Optional ByVal main As Form = Nothing)
         Dim closer As New Timer With {.Interval = 50}
-        AddHandler closer.Tick, Sub() AnswerDialogs(Nothing)
+        AddHandler closer.Tick, Sub() AnswerDialogs(main)
         closer.Start()
         Try
             body()
