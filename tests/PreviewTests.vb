@@ -38,6 +38,7 @@ Module PreviewTests
         File.WriteAllText(b, "nothing")
         WriteSettings()
         DialogHandler = Sub(f)
+                            If TypeOf f Is Frm0030CANCEL Then Return
                             FileNameBox(f).Text = csv
                             Press(f, "Save")
                         End Sub

@@ -28,6 +28,13 @@ Module TestRunner
             For Each m As MethodInfo In t.GetMethods(BindingFlags.Public Or BindingFlags.Static Or BindingFlags.DeclaredOnly)
                 If m.GetParameters().Length > 0 Then Continue For
                 If args.Length > 0 AndAlso Not args.Any(Function(a) m.Name.Contains(a)) Then Continue For
+                ' A test still running after two minutes is stuck in a dialog: the run ends there.
+                Dim name As String = m.Name
+                Dim soFar As String = passed & " passed, " & (failed + 1) & " failed"
+                Dim watchdog As New Threading.Timer(Sub()
+                                                        Console.WriteLine("FAIL " & name & ": timed out" & vbLf & soFar)
+                                                        Environment.Exit(1)
+                                                    End Sub, Nothing, 120000, Threading.Timeout.Infinite)
                 Try
                     FreshStart()
                     m.Invoke(Nothing, Nothing)
@@ -38,6 +45,7 @@ Module TestRunner
                     Dim inner As Exception = If(TypeOf ex Is TargetInvocationException, ex.InnerException, ex)
                     Console.WriteLine("FAIL " & m.Name & ": " & inner.ToString())
                 End Try
+                watchdog.Dispose()
             Next
         Next
         Console.WriteLine(passed & " passed, " & failed & " failed")
