@@ -38,7 +38,6 @@ Module PreviewTests
         File.WriteAllText(b, "nothing")
         WriteSettings()
         DialogHandler = Sub(f)
-                            If TypeOf f Is Frm0030CANCEL Then Return
                             FileNameBox(f).Text = csv
                             Press(f, "Save")
                         End Sub
@@ -65,8 +64,8 @@ Module PreviewTests
         File.WriteAllText(a, String.Join(vbLf, Enumerable.Repeat("x x x x x x x x x x", 2000)))
         WriteSettings()
         Dim cancelled As Boolean = False
-        DialogHandler = Sub(f)
-                            If TypeOf f Is Frm0030CANCEL AndAlso Not cancelled Then
+        CancelHandler = Sub(f)
+                            If Not cancelled Then
                                 cancelled = True
                                 Press(f, "キャンセル")
                             End If

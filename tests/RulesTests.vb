@@ -192,7 +192,7 @@ Module RulesTests
         WriteSettings()
         Dim names As New Queue(Of String)
         DialogHandler = Sub(f)
-                            If names.Count = 0 OrElse TypeOf f Is Frm0030CANCEL Then Return
+                            If names.Count = 0 Then Return
                             FileNameBox(f).Text = names.Dequeue()
                             Press(f, "Save")
                         End Sub

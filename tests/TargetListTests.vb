@@ -10,7 +10,6 @@ Module TargetListTests
         File.WriteAllText(Path.Combine(dir, "b.dat"), "b")
         WriteSettings("フォルダパス", dir)
         DialogHandler = Sub(f)
-                            If TypeOf f Is Frm0030CANCEL Then Return
                             FileNameBox(f).Text = """a.txt"" ""b.dat"""
                             Press(f, "Open")
                         End Sub
@@ -30,7 +29,6 @@ Module TargetListTests
         File.WriteAllText(Path.Combine(dir, "sub", "c.bin"), "c")
         WriteSettings("フォルダパス", dir, "対象追加", "False")
         DialogHandler = Sub(f)
-                            If TypeOf f Is Frm0030CANCEL Then Return
                             Press(f, "OK")
                         End Sub
         WithMain(Sub(frm)

@@ -11,8 +11,10 @@ Module TestRunner
     Public Messages As New List(Of String)
     ''' <summary>Button captions to press in the next message boxes; OK/Yes is pressed when empty.</summary>
     Public Answers As New Queue(Of String)
-    ''' <summary>Handles a modal form other than a message box, and the cancel window.</summary>
+    ''' <summary>Handles a modal form other than a message box.</summary>
     Public DialogHandler As Action(Of Form)
+    ''' <summary>Handles the cancel window (処理中) while it is shown; it is left alone when Nothing.</summary>
+    Public CancelHandler As Action(Of Frm0030CANCEL)
 
     Sub Main(ByVal args As String())
         ' Any web request the start makes is sent to a closed loopback port, so it fails at once.
@@ -67,6 +69,7 @@ Module TestRunner
         Messages.Clear()
         Answers.Clear()
         DialogHandler = Nothing
+        CancelHandler = Nothing
     End Sub
 
     ''' <summary>Writes the settings file the next start reads; the update check stays off.</summary>
@@ -116,15 +119,17 @@ Module TestRunner
 
     Private Sub AnswerDialogs(ByVal main As Form)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f Is main OrElse Not f.Visible OrElse Not (f.Modal OrElse TypeOf f Is Frm0030CANCEL) Then Continue For
-            If f.GetType().Name = "MessageBoxForm" Then
+            If f Is main OrElse Not f.Visible Then Continue For
+            If TypeOf f Is Frm0030CANCEL Then
+                If CancelHandler IsNot Nothing Then CancelHandler(DirectCast(f, Frm0030CANCEL))
+            ElseIf f.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 Dim wanted As String = If(Answers.Count > 0, Answers.Dequeue(), Nothing)
                 Dim buttons = Controls(f).OfType(Of Button)().Where(Function(b) b.Visible).ToList()
                 Dim pick As Button = If(wanted Is Nothing, buttons.FirstOrDefault(Function(b) b.Text = "OK" OrElse b.Text = "Yes"), buttons.FirstOrDefault(Function(b) b.Text = wanted))
                 If pick Is Nothing Then pick = buttons.First()
                 pick.PerformClick()
-            ElseIf DialogHandler IsNot Nothing Then
+            ElseIf f.Modal AndAlso DialogHandler IsNot Nothing Then
                 DialogHandler(f)
             End If
         Next
