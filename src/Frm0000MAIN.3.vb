@@ -135,7 +135,7 @@ Partial Public Class Frm0000MAIN
         Dim Tbl処理 As New DataTable
         Dim Obj As DataGridViewColumn
 
-        Tbl処理.Columns.Add("有効")
+        Tbl処理.Columns.Add("有効", GetType(Boolean))
         Tbl処理.Columns.Add("対象文字列")
         Tbl処理.Columns.Add("置換文字列")
 

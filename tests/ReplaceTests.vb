@@ -50,21 +50,29 @@ Module ReplaceTests
         AreEqual("ABC１２３", File.ReadAllText(a), "letters only")
     End Sub
 
-    ''' <summary>Job 10: tab パターン置換 applies the enabled rows in grid order, after ↑ and a click on 有効.</summary>
+    ''' <summary>
+    ''' Job 10: tab パターン置換 shows the saved 有効 states, a click on 有効 flips the box, and the
+    ''' enabled rows are applied in grid order after ↑.
+    ''' </summary>
     Public Sub PatternReplaceAppliesEnabledRowsInOrder()
         Dim dir As String = TempDir()
         Dim a As String = Path.Combine(dir, "a.txt")
         File.WriteAllText(a, "a")
         WriteSettings("置換確認", "False")
+        File.WriteAllText(PTstrAPPF & PTstrXmlPT & ".xml", "<TExchangePT><PE>True</PE><PT>b</PT><PD>c</PD><PE>True</PE><PT>a</PT><PD>b</PD><PE>False</PE><PT>c</PT><PD>X</PD></TExchangePT>")
         WithMain(Sub(frm)
                      frm.S_Lsv対象_Add(a, True)
                      frm.TabMAIN.SelectedIndex = 2
                      Dim grid As DataGridView = frm.Dgvパターン
-                     For Each pair As String() In {New String() {"b", "c"}, New String() {"a", "b"}, New String() {"c", "X"}}
-                         AddPattern(grid, True, pair(0), pair(1))
+                     Dim savedStates As Boolean() = {True, True, False}
+                     For r As Integer = 0 To 2
+                         AreEqual(savedStates(r), grid(0, r).FormattedValue, "saved 有効 box of row " & r & " as shown")
                      Next
-                     grid.CurrentCell = grid(0, 2)
-                     GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, New Object() {New DataGridViewCellEventArgs(0, 2)})
+                     For Each shown As Boolean In {True, False}
+                         grid.CurrentCell = grid(0, 2)
+                         GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, New Object() {New DataGridViewCellEventArgs(0, 2)})
+                         AreEqual(shown, grid(0, 2).FormattedValue, "a click flips the box")
+                     Next
                      grid.CurrentCell = grid(1, 1)
                      frm.BtnUP.PerformClick()
                      frm.Btn置換実行.PerformClick()
