@@ -214,6 +214,7 @@ Partial Public Class Frm0000MAIN
                 Case Windows.Forms.DialogResult.Yes
                     StrTxt後 = .Rxt後.Text
             End Select
+            .Dispose()
         End With
 
         F_置換確認_SHOW = Rtn
@@ -492,6 +493,7 @@ Partial Public Class Frm0000MAIN
                 End Select
             End If
         Catch ex As Exception
+            M_Msg("Cその他", ex.ToString, System.Reflection.MethodBase.GetCurrentMethod.Name)
         Finally
             ' This runs even after an error, so the candidate buttons and the export button follow
             ' the current result list.

@@ -160,7 +160,7 @@ Partial Public Class Frm0000MAIN
             PstrItemT(31) = "キリル語 (DOS)"
             PstrItemT(32) = "キリル語 (ISO)"
             PstrItemT(33) = "キリル語 (KOI8-R)"
-            PstrItemT(34) = "キリル語 (KOI8-R)"
+            PstrItemT(34) = "キリル語 (KOI8-U)"
             PstrItemT(35) = "キリル語 (Mac)"
             PstrItemT(36) = "キリル語 (Windows)"
             PstrItemT(37) = "クロアチア語 (Mac)"

@@ -166,8 +166,8 @@ Partial Public Class Frm0000MAIN
                 For Each strstr In ZCCOMMON.PstrFile
                     ' Each saved entry is a one-character flag followed by the path. "T" adds the
                     ' item checked and any other character adds it unchecked. An empty entry
-                    ' throws, and the outer Catch ends the rest of the loading, command line
-                    ' arguments included.
+                    ' throws, and the outer Catch reports it and ends the rest of the loading,
+                    ' command line arguments included.
                     Call S_Lsv対象_Add(strstr.Substring(1), IIf(strstr.Substring(0, 1) = "T", True, False), True)
                     Pgb処理.Value += 1
                 Next
@@ -178,7 +178,7 @@ Partial Public Class Frm0000MAIN
                 Call S_Lsv対象_Add(item, True, True)
             Next
         Catch ex As Exception
-
+            M_Msg("Cその他", ex.ToString, System.Reflection.MethodBase.GetCurrentMethod.Name)
         Finally
 
 #Region "初期処理終了"

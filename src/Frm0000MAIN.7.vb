@@ -188,6 +188,10 @@ Partial Public Class Frm0000MAIN
             ' The selection follows the moved row, so repeated clicks keep moving the same entry.
             Dgv.Item(Dgv.SelectedCells(0).ColumnIndex, Dgv.SelectedCells(0).RowIndex - 1).Selected = True
             Call C_XML_Write_パターン()
+            Call S_Lsv対象_件数CLEAR()
+            If F_対象件数_CHECK(True) AndAlso Chk対象強調.Checked Then
+                Call S_プレビュー_強調(Chk検索結果一覧.Checked, True)
+            End If
         End If
 
         Pflg処理 = False
@@ -217,6 +221,10 @@ Partial Public Class Frm0000MAIN
 
             Dgv.Item(Dgv.SelectedCells(0).ColumnIndex, Dgv.SelectedCells(0).RowIndex + 1).Selected = True
             Call C_XML_Write_パターン()
+            Call S_Lsv対象_件数CLEAR()
+            If F_対象件数_CHECK(True) AndAlso Chk対象強調.Checked Then
+                Call S_プレビュー_強調(Chk検索結果一覧.Checked, True)
+            End If
         End If
 
         Pflg処理 = False

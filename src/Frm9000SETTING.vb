@@ -20,7 +20,7 @@ Public Class Frm9000SETTING
                 End If
             Next
             If P重複 = 0 Then
-                Lsb拡張子.Items.Add(Txt拡張子.Text)
+                Lsb拡張子.Items.Add(Pコピー拡張子)
             End If
             Txt拡張子.Clear()
         End If

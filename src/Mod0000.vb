@@ -186,7 +186,7 @@ Module Mod0000
             End While
             ' Shr処理 0 is an explicit check that reports every outcome; any other value stays
             ' silent unless a newer version is found.
-            If strVersionOnline <= Application.ProductVersion Then
+            If New Version(strVersionOnline) <= New Version(Application.ProductVersion) Then
                 If Shr処理 = 0 Then
                     M_Msg("Iその他", "ご利用の " & PTstrAPPN & " は最新版です。", "")
                 End If
@@ -556,6 +556,7 @@ Module Mod0000
         Str対象 = Str対象.Replace("$", "\$")
         Str対象 = Str対象.Replace("[", "\[")
         Str対象 = Str対象.Replace("]", "\]")
+        Str対象 = Str対象.Replace("{", "\{")
         Str対象 = Str対象.Replace("*", "\*")
         Str対象 = Str対象.Replace("+", "\+")
         Str対象 = Str対象.Replace("?", "\?")
@@ -616,10 +617,10 @@ Module Mod0000
                 , ByVal Str置換 As String _
                 )
         Try
-            ' Str置換 is a .NET replacement pattern even when Boo正規表現 is False, so "$1", "$$" or
-            ' "${name}" in it are interpreted rather than inserted literally.
+            ' Str置換 is a .NET replacement pattern only when Boo正規表現 is True, so "$1", "$$" or
+            ' "${name}" are interpreted there; otherwise "$" is doubled and the text is inserted as typed.
             StrTxt前 = System.Text.RegularExpressions.Regex.Replace(StrTxt前, _
-                        IIf(Boo正規表現 = True, Str対象, F_正規表現_CHANGE(Str対象)), Str置換, _
+                        IIf(Boo正規表現 = True, Str対象, F_正規表現_CHANGE(Str対象)), IIf(Boo正規表現 = True, Str置換, Str置換.Replace("$", "$$")), _
                         System.Text.RegularExpressions.RegexOptions.Multiline Or IIf(Boo大小区別 = True, System.Text.RegularExpressions.RegexOptions.None, System.Text.RegularExpressions.RegexOptions.IgnoreCase))
         Catch ex As Exception
             M_Msg("Cその他", ex.ToString, System.Reflection.MethodBase.GetCurrentMethod.Name)
@@ -980,7 +981,7 @@ Module Mod0000
                                 ' Word-head mode matches three cases: a lowercase letter at line
                                 ' start; a lowercase letter together with the preceding character
                                 ' outside the class; or a letter followed by an uppercase run.
-                                strパターン = "^[ａ-ｚa-z]|[^Ａ-Ｚａ-ｚA-Za-z'’-－][ａ-ｚa-z]"
+                                strパターン = "^[ａ-ｚa-z]|[^Ａ-Ｚａ-ｚA-Za-z'’\-－][ａ-ｚa-z]"
                                 strパターン = strパターン & "|[Ａ-Ｚａ-ｚA-Za-z][Ａ-ＺA-Z]+"
                         End Select
                 End Select
@@ -1103,12 +1104,13 @@ Module Mod0000
                                             If Int件数 = 0 Then
                                                 Int_Start = m.Index - Int伸び
                                             End If
-                                            ' The reverse case: a half-width voiced pair of two
+                                            ' The reverse case: each half-width voiced pair of two
                                             ' characters becomes one full-width character. The
-                                            ' selection is one shorter, and later matches move
-                                            ' left by one.
-                                            .Select(m.Index - Int伸び, m.Length - 1)
-                                            Int伸び += 1
+                                            ' selection is one shorter per pair in the match, and
+                                            ' later matches move left by as many.
+                                            Dim Int濁音 As Integer = System.Text.RegularExpressions.Regex.Matches(m.Value, "ｶﾞ|ｷﾞ|ｸﾞ|ｹﾞ|ｺﾞ|ｻﾞ|ｼﾞ|ｽﾞ|ｾﾞ|ｿﾞ|ﾀﾞ|ﾁﾞ|ﾂﾞ|ﾃﾞ|ﾄﾞ|ﾊﾞ|ﾋﾞ|ﾌﾞ|ﾍﾞ|ﾎﾞ|ﾊﾟ|ﾋﾟ|ﾌﾟ|ﾍﾟ|ﾎﾟ").Count
+                                            .Select(m.Index - Int伸び, m.Length - Int濁音)
+                                            Int伸び += Int濁音
                                         Else
                                             If Int件数 = 0 Then
                                                 Int_Start = m.Index - Int伸び
@@ -1158,7 +1160,7 @@ Module Mod0000
                         If Int件数 > V_ToInt(Frm0000MAIN.TxtMAX強調.Text) And V_ToInt(Frm0000MAIN.TxtMAX強調.Text) <> 0 Then
                             Exit Do
                         End If
-                        If Int件数 = 101 And objFrm0030.Pshrキャンセル = 0 Then
+                        If Int件数 >= 101 And objFrm0030.Pshrキャンセル = 0 Then
                             objFrm0030.Pshrキャンセル = 1
                             S_二重実行防止(ObjFrm, 0)
                             objFrm0030.Show()
@@ -1325,14 +1327,14 @@ Module Mod0000
 
                                 If Boo行数 = False OrElse (Boo行数 And Int_Start > m.Index) Then   '集約_Start保持
                                     Int_Start = m.Index
-                                    Int_Start2 = objPT.P03Str置換文字列.Length
+                                    Int_Start2 = objPT.P03Str置換文字列.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf).Length
                                     Boo行数 = True
                                 End If
                                 ' The box text is edited in place, so each earlier replacement of
                                 ' this pattern shifts later matches. For example, "aXbX" with X →
                                 ' "YY" has matches at 1 and 3; after the first edit the second is
                                 ' at 3 + (2 - 1) * 1 = 4.
-                                .Select(m.Index + (objPT.P03Str置換文字列.Length - m.Length) * int段階1, m.Length)
+                                .Select(m.Index + (objPT.P03Str置換文字列.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf).Length - m.Length) * int段階1, m.Length)
                                 Select Case Int段階 Mod 5
                                     Case 1
                                         .SelectionBackColor = colColor置換(0)
@@ -1476,7 +1478,7 @@ Module Mod0000
                     Case 1
                         strパターン = "[ａ-ｚa-z]"
                     Case Else
-                        strパターン = "^[ａ-ｚa-z]|[^Ａ-Ｚａ-ｚA-Za-z'’-－][ａ-ｚa-z]"
+                        strパターン = "^[ａ-ｚa-z]|[^Ａ-Ｚａ-ｚA-Za-z'’\-－][ａ-ｚa-z]"
                         strパターン = strパターン & "|[Ａ-Ｚａ-ｚA-Za-z][Ａ-ＺA-Z]+"
                 End Select
 

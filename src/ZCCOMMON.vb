@@ -188,7 +188,7 @@ L_Err:
             .CommandType = CommandType.Text
             .CommandText = strSQL
             'SQL:トランザクション開始
-            If shrTrans = 1 Or shrTrans = 2 Or shrTrans = 3 And PobjSQLTrans Is Nothing Then PobjSQLTrans = PobjSQLConnect.BeginTransaction()
+            If (shrTrans = 1 Or shrTrans = 2 Or shrTrans = 3) And PobjSQLTrans Is Nothing Then PobjSQLTrans = .Connection.BeginTransaction()
             If shrTrans >= 1 Then .Transaction = PobjSQLTrans
             C_LOG_Create(1, strSQL)
             objCMD.ExecuteNonQuery()
@@ -316,6 +316,7 @@ L_Err:
     Public Sub C_XML_Read()
         'XMLファイル読み込み
 
+        Dim objreaderXML As XmlReader = Nothing
         Try
 
             'インスタンス生成（XMLリーダ設定）
@@ -330,7 +331,7 @@ L_Err:
             End If
 
             'インスタンス生成（ファイル名・XMLリーダ設定）
-            Dim objreaderXML As XmlReader = XmlReader.Create(Strファイル名)
+            objreaderXML = XmlReader.Create(Strファイル名)
 
             Dim IntSettingCount As Integer
             '一覧のインデックスを設定するための変数
@@ -356,11 +357,11 @@ L_Err:
                 End Select
             End While
 
-            'Closeしないと電話をおかけになった回線が混みあっています何とかかんとか
-            objreaderXML.Close()
-
         Catch ex As Exception
             M_Msg("Cその他", ex.ToString, System.Reflection.MethodBase.GetCurrentMethod.Name)
+        Finally
+            'Closeしないと電話をおかけになった回線が混みあっています何とかかんとか
+            If objreaderXML IsNot Nothing Then objreaderXML.Close()
         End Try
     End Sub
 
@@ -394,7 +395,7 @@ L_Err:
         Dim IntDirCount As Integer
         Dim ShrElemFlg As Short
         Dim Strファイル名 As String
-        Dim objreaderXML As XmlReader
+        Dim objreaderXML As XmlReader = Nothing
         Dim objreaderSettings As XmlReaderSettings = New XmlReaderSettings()
 
         Try
@@ -496,11 +497,11 @@ L_Err:
                 End Select
             End While
 
-            'Closeしないと電話をおかけになった回線が混みあっています何とかかんとか
-            objreaderXML.Close()
-
         Catch ex As Exception
             M_Msg("Cその他", ex.ToString, System.Reflection.MethodBase.GetCurrentMethod.Name)
+        Finally
+            'Closeしないと電話をおかけになった回線が混みあっています何とかかんとか
+            If objreaderXML IsNot Nothing Then objreaderXML.Close()
         End Try
     End Sub
 

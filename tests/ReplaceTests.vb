@@ -52,7 +52,8 @@ Module ReplaceTests
 
     ''' <summary>
     ''' Job 10: tab パターン置換 shows the saved 有効 states, a click on 有効 flips the box, and the
-    ''' enabled rows are applied in grid order after ↑.
+    ''' enabled rows are applied in grid order after ↑, which recounts the previewed file. A
+    ''' multi-line replacement, confirmed in Frm0020CHECK, is written as its after pane shows it.
     ''' </summary>
     Public Sub PatternReplaceAppliesEnabledRowsInOrder()
         Dim dir As String = TempDir()
@@ -63,6 +64,7 @@ Module ReplaceTests
         WithMain(Sub(frm)
                      frm.S_Lsv対象_Add(a, True)
                      frm.TabMAIN.SelectedIndex = 2
+                     SelectTarget(frm, 0)
                      Dim grid As DataGridView = frm.Dgvパターン
                      Dim savedStates As Boolean() = {True, True, False}
                      For r As Integer = 0 To 2
@@ -75,11 +77,24 @@ Module ReplaceTests
                      Next
                      grid.CurrentCell = grid(1, 1)
                      frm.BtnUP.PerformClick()
+                     AreEqual("2件", frm.Lblラベル2.Text, "count after ↑")
                      frm.Btn置換実行.PerformClick()
                  End Sub)
         AreEqual("c", File.ReadAllText(a), "a→b then b→c, c→X disabled")
         Dim saved As String = File.ReadAllText(PTstrAPPF & PTstrXmlPT & ".xml")
         Assert(saved.IndexOf("<PT>a</PT>") < saved.IndexOf("<PT>b</PT>") AndAlso saved.Contains("<PE>False</PE>"), "order and 有効 saved: " & saved)
+
+        FreshStart()
+        File.WriteAllText(a, "XyX")
+        WriteSettings()
+        File.WriteAllText(PTstrAPPF & PTstrXmlPT & ".xml", "<TExchangePT><PE>True</PE><PT>X</PT><PD>a" & vbLf & "b</PD></TExchangePT>")
+        DialogHandler = Sub(f) DirectCast(f, Frm0020CHECK).Btn置換YES.PerformClick()
+        WithMain(Sub(frm)
+                     frm.S_Lsv対象_Add(a, True)
+                     frm.TabMAIN.SelectedIndex = 2
+                     frm.Btn置換実行.PerformClick()
+                 End Sub)
+        AreEqual("a" & vbCrLf & "bya" & vbCrLf & "b", File.ReadAllText(a), "both X replaced by the two-line text")
     End Sub
 
     ''' <summary>Job 11: searched strings fill the history combo, newest first; choosing one refills the box; Delete removes it.</summary>

@@ -61,6 +61,9 @@ Module RulesTests
         Dim text As String = "a.b axb"
         S_置換(True, False, text, "a.b", "X")
         AreEqual("X axb", text, "plain replace")
+        text = "a{2} aa"
+        S_置換(True, False, text, "a{2}", "X")
+        AreEqual("X aa", text, "plain replace: braces taken literally")
         text = "2024-01-02"
         S_置換(True, True, text, "(\d+)-(\d+)-(\d+)", "$3/$2/$1")
         AreEqual("02/01/2024", text, "regex replace with groups")
@@ -91,8 +94,8 @@ Module RulesTests
         S_一括置換(False, count, line, "A", True, True, True, True, False, True, True, 0)
         AreEqual(5, count, "count mode counts the full-width characters")
 
-        For Each c As Object() In {New Object() {0, "hello world wide"}, New Object() {1, "HELLO WORLD WIDE"}, New Object() {2, "Hello World Wide"}}
-            Dim text As String = "hello WORLD wide"
+        For Each c As Object() In {New Object() {0, "hello world　wide"}, New Object() {1, "HELLO WORLD　WIDE"}, New Object() {2, "Hello World　Wide"}}
+            Dim text As String = "hello WORLD　wide"
             S_一括置換(True, 0, text, "B", False, False, False, False, False, False, False, CShort(c(0)))
             AreEqual(CStr(c(1)), text, "case mode " & c(0))
         Next

@@ -16,14 +16,14 @@ Module ShellTests
                  End Sub)
     End Sub
 
-    ''' <summary>Job 18: ソフトウェアの更新 reads the feed and offers a newer version's page.</summary>
+    ''' <summary>Job 18: ソフトウェアの更新 reads the feed and offers a newer version's page; 1.10 is newer than the tests' 1.9.</summary>
     Public Sub UpdateCheckOffersNewerVersion()
         WriteSettings()
-        Using feed As New FeedStandIn("99.0")
+        Using feed As New FeedStandIn("1.10.0.0")
             Answers.Enqueue("No")
             WithMain(Sub(frm) frm.Tsm更新.PerformClick())
         End Using
-        Assert(Messages.Last().StartsWith(PTstrAPPN & " のバージョン 99.0 が見つかりました。"), "newer version offered: " & Messages.Last())
+        Assert(Messages.Last().StartsWith(PTstrAPPN & " のバージョン 1.10.0.0 が見つかりました。"), "newer version offered: " & Messages.Last())
     End Sub
 
     ''' <summary>The same version is reported as current; a feed that can't be read is reported too.</summary>
