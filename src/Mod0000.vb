@@ -1100,7 +1100,8 @@ Module Mod0000
                                             .Select(m.Index + Int伸び, m.Length)
                                         End If
                                     Else
-                                        If System.Text.RegularExpressions.Regex.IsMatch(m.Value, "ｶﾞ|ｷﾞ|ｸﾞ|ｹﾞ|ｺﾞ|ｻﾞ|ｼﾞ|ｽﾞ|ｾﾞ|ｿﾞ|ﾀﾞ|ﾁﾞ|ﾂﾞ|ﾃﾞ|ﾄﾞ|ﾊﾞ|ﾋﾞ|ﾌﾞ|ﾍﾞ|ﾎﾞ|ﾊﾟ|ﾋﾟ|ﾌﾟ|ﾍﾟ|ﾎﾟ") Then
+                                        Dim Int濁音 As Integer = System.Text.RegularExpressions.Regex.Matches(m.Value, "ｶﾞ|ｷﾞ|ｸﾞ|ｹﾞ|ｺﾞ|ｻﾞ|ｼﾞ|ｽﾞ|ｾﾞ|ｿﾞ|ﾀﾞ|ﾁﾞ|ﾂﾞ|ﾃﾞ|ﾄﾞ|ﾊﾞ|ﾋﾞ|ﾌﾞ|ﾍﾞ|ﾎﾞ|ﾊﾟ|ﾋﾟ|ﾌﾟ|ﾍﾟ|ﾎﾟ").Count
+                                        If Int濁音 > 0 Then
                                             If Int件数 = 0 Then
                                                 Int_Start = m.Index - Int伸び
                                             End If
@@ -1108,7 +1109,6 @@ Module Mod0000
                                             ' characters becomes one full-width character. The
                                             ' selection is one shorter per pair in the match, and
                                             ' later matches move left by as many.
-                                            Dim Int濁音 As Integer = System.Text.RegularExpressions.Regex.Matches(m.Value, "ｶﾞ|ｷﾞ|ｸﾞ|ｹﾞ|ｺﾞ|ｻﾞ|ｼﾞ|ｽﾞ|ｾﾞ|ｿﾞ|ﾀﾞ|ﾁﾞ|ﾂﾞ|ﾃﾞ|ﾄﾞ|ﾊﾞ|ﾋﾞ|ﾌﾞ|ﾍﾞ|ﾎﾞ|ﾊﾟ|ﾋﾟ|ﾌﾟ|ﾍﾟ|ﾎﾟ").Count
                                             .Select(m.Index - Int伸び, m.Length - Int濁音)
                                             Int伸び += Int濁音
                                         Else
@@ -1307,6 +1307,9 @@ Module Mod0000
                                 m = m.NextMatch
                             Loop
                         Else
+                            ' The box holds LF-only text, so the replacement is inserted, and its
+                            ' length counted, with LF line breaks.
+                            Dim Str置換文字列 As String = objPT.P03Str置換文字列.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf)
                             Do While m.Success
 
                                 ' Cancelling in the after view leaves the box partly replaced. Yes
@@ -1327,14 +1330,14 @@ Module Mod0000
 
                                 If Boo行数 = False OrElse (Boo行数 And Int_Start > m.Index) Then   '集約_Start保持
                                     Int_Start = m.Index
-                                    Int_Start2 = objPT.P03Str置換文字列.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf).Length
+                                    Int_Start2 = Str置換文字列.Length
                                     Boo行数 = True
                                 End If
                                 ' The box text is edited in place, so each earlier replacement of
                                 ' this pattern shifts later matches. For example, "aXbX" with X →
                                 ' "YY" has matches at 1 and 3; after the first edit the second is
                                 ' at 3 + (2 - 1) * 1 = 4.
-                                .Select(m.Index + (objPT.P03Str置換文字列.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf).Length - m.Length) * int段階1, m.Length)
+                                .Select(m.Index + (Str置換文字列.Length - m.Length) * int段階1, m.Length)
                                 Select Case Int段階 Mod 5
                                     Case 1
                                         .SelectionBackColor = colColor置換(0)
@@ -1350,7 +1353,7 @@ Module Mod0000
 
                                 ' Replaces the selected match in the box itself, which is what
                                 ' makes the offsets in the Select above necessary.
-                                .SelectedText = objPT.P03Str置換文字列.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf)
+                                .SelectedText = Str置換文字列
                                 Int件数 += 1
                                 int段階1 = int段階1 + 1
 
