@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Public Class Frm0010PREVIEWaaa
+Partial Public Class Frm0010PREVIEW
     Inherits System.Windows.Forms.Form
 
     'フォームオーバーライドはフォーム クリーンアップを実行する後に使用されます..
@@ -19,7 +19,7 @@ Partial Public Class Frm0010PREVIEWaaa
     'コード エディタを使って変更しないでください。
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Frm0010PREVIEWaaa))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Frm0010PREVIEW))
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.Btn候補次 = New System.Windows.Forms.Button
         Me.Btn候補前 = New System.Windows.Forms.Button

@@ -1,4 +1,4 @@
-Public Class Frm0010PREVIEWaaa
+Public Class Frm0010PREVIEW
 
     Public Sub S_プレビュー_DISP(ByVal StrFilePath As String)
         With Me
