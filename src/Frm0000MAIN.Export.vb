@@ -10,7 +10,7 @@ Partial Public Class Frm0000MAIN
     ''' Writes the result list to the chosen file and opens it. The chosen folder and name become
     ''' the defaults for the next export.
     ''' </summary>
-    Private Sub BtnCSV出力_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btnテキスト出力.Click
+    Private Sub Btnテキスト出力_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btnテキスト出力.Click
         Dim S_項目 As StringBuilder
         Dim S_前のフルパス As String
         Dim S_前の行 As String

@@ -23,7 +23,7 @@ Public Class Frm0030CANCEL
     ''   引数：ByVal sender As System.Object, ByVal e As System.EventArgs
     ''   備考：無し
     ''----------------------------------------------------------------------------''
-    Private Sub Frm0030HIGHLIGHT_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub Frm0030CANCEL_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         'リフレッシュ
         Me.SetStyle(ControlStyles.AllPaintingInWmPaint, True)
