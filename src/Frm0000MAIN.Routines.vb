@@ -354,13 +354,8 @@ Partial Public Class Frm0000MAIN
                             End If
                         End If
                     Case 1 '処理2
-                        Dim boo件数 As Boolean = True
                         Dim strTAB As String = CStr(IIf(Me.Rdb一括A.Checked = True, "A", "B"))
                         Dim shr全半処理 As Short = 0
-                        Dim boo確認 As Boolean = Me.Chk置換確認.Checked
-                        Dim boo置換対象 As Boolean = Me.Chk置換対象.Checked
-                        Dim boo大小区別 As Boolean = Me.Chk大小区別.Checked
-                        Dim boo正規表現 As Boolean = Me.Chk正規表現.Checked
                         Dim boo一括全半 As Boolean = Me.Rdb一括全半.Checked
                         Dim boo一括英字 As Boolean = Me.Chk一括英字.Checked
                         Dim boo一括数字 As Boolean = Me.Chk一括数字.Checked
@@ -456,13 +451,8 @@ Partial Public Class Frm0000MAIN
                         End If
                     Case 1 '処理2
                         If Me.Chk対象強調.Checked = True Then
-                            Dim boo件数 As Boolean = True
                             Dim strTAB As String = CStr(IIf(Me.Rdb一括A.Checked = True, "A", "B"))
                             Dim shr全半処理 As Short = 0
-                            Dim boo確認 As Boolean = Me.Chk置換確認.Checked
-                            Dim boo置換対象 As Boolean = Me.Chk置換対象.Checked
-                            Dim boo大小区別 As Boolean = Me.Chk大小区別.Checked
-                            Dim boo正規表現 As Boolean = Me.Chk正規表現.Checked
                             Dim boo一括全半 As Boolean = Me.Rdb一括全半.Checked
                             Dim boo一括英字 As Boolean = Me.Chk一括英字.Checked
                             Dim boo一括数字 As Boolean = Me.Chk一括数字.Checked

@@ -428,10 +428,7 @@ Partial Public Class Frm0000MAIN
 
     ''' <summary>Drop後</summary>
     Private Sub Lsv対象_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
-        Dim lsv As ListView = CType(sender, ListView)
-        Dim objItems As ListView.SelectedListViewItemCollection = Nothing 'ListViewItem
         Dim strFiles As String() = Nothing 'ファイル情報
-        Dim objNode As TreeNode = Nothing
 
         Me.Cursor = Cursors.WaitCursor
         ' This is set while adding, so the selection and check handlers of the ListView do nothing
@@ -459,7 +456,6 @@ Partial Public Class Frm0000MAIN
                 Lblラベル.Text = "ファイル数取得中･･･"
                 Me.Refresh()
                 For Each strFile As String In strFiles
-                    Dim shortcnt As Int16 = 0
                     If File.Exists(strFile) = True Then
                         intAllCount += 1
                     ElseIf Directory.Exists(strFile) = True Then
@@ -584,8 +580,6 @@ Partial Public Class Frm0000MAIN
         If Pflg処理 = True Then
             Exit Sub
         End If
-
-        Dim lsv As ListView = CType(sender, ListView)
 
         Call S_ラベル_Disp("")
     End Sub

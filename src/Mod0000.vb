@@ -1656,7 +1656,6 @@ Module Mod0000
                     )
         Dim objColumn As New System.Windows.Forms.DataGridViewCheckBoxColumn
         Dim objColumnStyle As New System.Windows.Forms.DataGridViewCellStyle
-        Dim i As Integer = 0
 
         With objColumn
             .HeaderText = StrColumnName

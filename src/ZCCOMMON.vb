@@ -35,7 +35,6 @@ Module ZCCOMMON
 
         'エラーリターン
 L_Err:
-        Dim rtn As Integer = Err.Number
         ZCMESSAGE.M_Msg("Cその他", Err.Erl & vbCrLf & Err.Number & vbCrLf & Err.Description _
         , Reflection.MethodBase.GetCurrentMethod.Name)
         Return -1
@@ -319,9 +318,6 @@ L_Err:
         Dim objreaderXML As XmlReader = Nothing
         Try
 
-            'インスタンス生成（XMLリーダ設定）
-            Dim objreaderSettings As XmlReaderSettings = New XmlReaderSettings()
-
             'ファイルパス
             Dim Strファイル名 As String = Mod0000.PTstrAPPF & Mod0000.PTstrXml & ".xml"
             ' With no settings file, StrSettings stays as it was and defaults apply.
@@ -392,11 +388,9 @@ L_Err:
     Public Sub C_XML_Read_パターン()
         Dim IntStrPTsCount As Integer
         Dim IntTexCount As Integer
-        Dim IntDirCount As Integer
         Dim ShrElemFlg As Short
         Dim Strファイル名 As String
         Dim objreaderXML As XmlReader = Nothing
-        Dim objreaderSettings As XmlReaderSettings = New XmlReaderSettings()
 
         Try
             'ファイルパス
@@ -410,7 +404,6 @@ L_Err:
 
 
             IntTexCount = 0
-            IntDirCount = 0
 
             '一覧のインデックスを設定するための変数
             IntStrPTsCount = 0
