@@ -7,7 +7,7 @@ Partial Public Class Frm0000MAIN
 
     Private Sub Tsmバックアップフォルダ_Click(sender As System.Object, e As System.EventArgs) Handles Tsmバックアップフォルダ.Click
 
-        Dim WF As String = ""
+        Dim strBKPath As String = ""
 
         ' The values mean: "False" or "0" is no backup, "2" is the last backup folder, "3" is the
         ' configured folder, and anything else is the default folder under the application folder.
@@ -16,16 +16,16 @@ Partial Public Class Frm0000MAIN
                 M_Msg("Iその他", "現在の設定はバックアップ「しない」に設定されています。", "")
                 Exit Sub
             Case "2"
-                WF = C_Set_Get("最終バックアップフォルダ")
+                strBKPath = C_Set_Get("最終バックアップフォルダ")
             Case "3"
-                WF = C_Set_Get("バックアップフォルダ")
+                strBKPath = C_Set_Get("バックアップフォルダ")
             Case Else
-                WF = PTstrAPPF & PTstrBKUP
+                strBKPath = PTstrAPPF & PTstrBKUP
         End Select
 
-        If IO.Directory.Exists(WF) Then
+        If IO.Directory.Exists(strBKPath) Then
             ' Starting a directory path opens it in the Windows shell.
-            Process.Start(WF)
+            Process.Start(strBKPath)
         Else
             M_Msg("Iその他", "バックアップフォルダがありません。", "")
             Exit Sub

@@ -11,7 +11,7 @@ Partial Public Class Frm0000MAIN
                 ' The chosen folder is saved before listing, so it is kept even if listing fails.
                 C_XML_Write("フォルダパス", FolderBrowserDialog1.SelectedPath, False)
 
-                Dim Pint件数 As Integer = 0
+                Dim intファイル数 As Integer = 0
                 Dim sFiles() As String = Nothing
 
                 Lblラベル.Text = "ファイル数取得中･･･"
@@ -20,14 +20,14 @@ Partial Public Class Frm0000MAIN
                 ' ends up in the Catch.
                 sFiles = System.IO.Directory.GetFiles(FolderBrowserDialog1.SelectedPath, "*", System.IO.SearchOption.AllDirectories)
                 If sFiles IsNot Nothing Then
-                    Pint件数 = sFiles.Length
+                    intファイル数 = sFiles.Length
                 End If
                 Lblラベル.Text = ""
                 Me.Refresh()
 
                 ' Above 2000 files the user is asked first. Return still runs Finally.
-                If 2000 < Pint件数 Then
-                    Select Case M_Msg("Qその他1", "選択されたフォルダには" & Pint件数 & "個のオブジェクトが存在します。" & vbCrLf & _
+                If 2000 < intファイル数 Then
+                    Select Case M_Msg("Qその他1", "選択されたフォルダには" & intファイル数 & "個のオブジェクトが存在します。" & vbCrLf & _
                                                     "処理を続行しますか？", "")
                         Case MsgBoxResult.Yes
                         Case Else
@@ -37,7 +37,7 @@ Partial Public Class Frm0000MAIN
                 End If
 
                 ' One step per file found, matching the single increment per file below.
-                Pgb処理.Maximum = Pint件数
+                Pgb処理.Maximum = intファイル数
                 Pgb処理.Value = 0
                 Pgb処理.Visible = True
 
@@ -86,13 +86,13 @@ Partial Public Class Frm0000MAIN
 
         Pflg処理 = True
 
-        Dim bln件数 As Boolean
+        Dim bln置換 As Boolean
         Dim bln確認 As Boolean
         Dim bln対象 As Boolean
         Dim bln大小 As Boolean
         Dim bln正規 As Boolean
 
-        Dim Oldender As DialogResult
+        Dim Rtn置換確認 As DialogResult
 
         Dim bln一括全半 As Boolean
         Dim bln一括英字 As Boolean
@@ -109,13 +109,13 @@ Partial Public Class Frm0000MAIN
         sname = Btn.Name
 
         Dim Pstr対象 As String = ""
-        Dim int検索開始位置 As Short = 0
+        Dim shr置換区分 As Short = 0
 
-        bln件数 = True
+        bln置換 = True
         Dim str一括A_B As String
 
         str一括A_B = IIf(Rdb一括A.Checked, "A", "B")
-        Dim Pint負荷 As Short = 0
+        Dim shrB処理 As Short = 0
 
         bln確認 = Chk置換確認.Checked
         bln対象 = Chk置換対象.Checked
@@ -146,14 +146,14 @@ Partial Public Class Frm0000MAIN
         Dim Pint置換ファイル数 As Integer = 0
         Dim PstrEncoding As String = ""
 
-        Oldender = Windows.Forms.DialogResult.None
+        Rtn置換確認 = Windows.Forms.DialogResult.None
         Dim F0030CANCEL As Frm0030CANCEL = New Frm0030CANCEL
         F0030CANCEL.Pshrキャンセル = 0
 
         ' The selected tab picks the mode: 0 is plain or regex, 1 is bulk conversion, 2 is the
         ' saved pattern list. It is read once here, so switching tabs during the run has no effect
         ' on it.
-        int検索開始位置 = TabMAIN.SelectedIndex
+        shr置換区分 = TabMAIN.SelectedIndex
         '******************************************************
         '入力前チェック 検索 / 更新
         '******************************************************
@@ -161,15 +161,15 @@ Partial Public Class Frm0000MAIN
             Case "Btn件数チェック", "Btn一括件数チェック"
                 ' The two count buttons set this to False, so False means count and preview only,
                 ' with nothing written.
-                bln件数 = False
+                bln置換 = False
         End Select
         ' 0, 1 and 2 follow the three case radio buttons and are passed on to S_一括置換 unchanged.
         If Rdb一括大小.Checked Then
-            Pint負荷 = 0
+            shrB処理 = 0
         ElseIf Rdb一括小大.Checked Then
-            Pint負荷 = 1
+            shrB処理 = 1
         Else
-            Pint負荷 = 2
+            shrB処理 = 2
         End If
 
         ' The Try/Finally below is not entered on this path, so the flag has to be cleared here.
@@ -185,29 +185,29 @@ Partial Public Class Frm0000MAIN
             Try
                 ' The empty-input checks apply only to the mode of the current tab. In replace
                 ' mode they run only when confirmation is on and Chk置換対象 is off.
-                If int検索開始位置 = 0 And bln件数 And bln確認 And Not bln対象 And Pstr対象文字列 = "" Then
+                If shr置換区分 = 0 And bln置換 And bln確認 And Not bln対象 And Pstr対象文字列 = "" Then
                     M_Msg("E未入力", "対象文字列が", "")
                     Exit Sub
 
-                ElseIf int検索開始位置 = 0 And Not bln件数 And Pstr対象文字列 = "" Then
+                ElseIf shr置換区分 = 0 And Not bln置換 And Pstr対象文字列 = "" Then
                     M_Msg("E未入力", "対象文字列が", "")
                     Exit Sub
 
-                ElseIf int検索開始位置 = 1 And bln件数 And bln確認 And Not bln対象 And _
+                ElseIf shr置換区分 = 1 And bln置換 And bln確認 And Not bln対象 And _
                                                Not bln一括英字 And Not bln一括数字 And _
                                                Not bln一括カナ And Not bln一括記号 And Not bln一括スペース And _
                                                str一括A_B = "A" Then
                     M_Msg("Eその他", "一括置換対象が選択されていません。", "")
                     Exit Sub
 
-                ElseIf int検索開始位置 = 1 And Not bln件数 And _
+                ElseIf shr置換区分 = 1 And Not bln置換 And _
                                                Not bln一括英字 And Not bln一括数字 And _
                                                Not bln一括カナ And Not bln一括記号 And Not bln一括スペース And _
                                                str一括A_B = "A" Then
                     M_Msg("Eその他", "一括置換対象が選択されていません。", "")
                     Exit Sub
 
-                ElseIf int検索開始位置 = 2 And bln件数 And bln確認 And Not bln対象 Then
+                ElseIf shr置換区分 = 2 And bln置換 And bln確認 And Not bln対象 Then
                     If IsNothing(StrPTs) Then
                         M_Msg("Eその他", "有効なパターン対象文字列がありません", "")
                         Exit Sub
@@ -226,7 +226,7 @@ Partial Public Class Frm0000MAIN
                         Exit Sub
                     End If
 
-                ElseIf int検索開始位置 = 2 And Not bln件数 Then
+                ElseIf shr置換区分 = 2 And Not bln置換 Then
                     If IsNothing(StrPTs) Then
                         M_Msg("Eその他", "有効なパターン対象文字列がありません", "")
                         Exit Sub
@@ -249,7 +249,7 @@ Partial Public Class Frm0000MAIN
 
                 ' The bulk confirmation is asked only when replacing without per-file
                 ' confirmation. Differing read and write encodings get a stronger warning.
-                If bln件数 And Not bln確認 Then
+                If bln置換 And Not bln確認 Then
                     If C_Set_Get("読込エンコード") <> C_Set_Get("書込エンコード") Then
                         If MsgBoxResult.Yes _
                                 <> M_Msg("Qその他2", "読込エンコードと書込エンコードが異なります。" & vbCrLf & "選択ファイルの置換を実行しますか？", "") Then
@@ -285,7 +285,7 @@ Partial Public Class Frm0000MAIN
 
                     ' Only count mode rebuilds the result list. A replace run leaves the last
                     ' results in place.
-                    If Not bln件数 Then
+                    If Not bln置換 Then
                         Lsv検索対象一覧.Items.Clear()
                     End If
 
@@ -299,7 +299,7 @@ Partial Public Class Frm0000MAIN
                         F0030CANCEL.Lbl件数.Text = item.Text
 
 
-                        If bln件数 Then
+                        If bln置換 Then
                             Lblラベル.Text = "検索中･･･ " & item.Text
                         Else
                             Lblラベル.Text = "チェック中･･･ " & item.Text
@@ -324,12 +324,12 @@ Partial Public Class Frm0000MAIN
                         ' is written only when Chk置換対象 is on.
                         If PstrBef <> "" Then      '伸縮機能追加に対応
 
-                            Select Case int検索開始位置
+                            Select Case shr置換区分
 
                                 Case 0
                                     ' This branch depends on the exact menu caption text. Renaming
                                     ' that caption changes which path runs.
-                                    If Chk検索結果一覧.Checked And Not bln件数 And Tsmプレビュー.Text = "プレビューOFF(&P)" Then
+                                    If Chk検索結果一覧.Checked And Not bln置換 And Tsmプレビュー.Text = "プレビューOFF(&P)" Then
 
                                         Rxtプレビュー.Hide()
                                         If Not F_件数_CHECK(bln大小, bln正規, PstrBef, Pstr対象文字列, Pint件数) Then
@@ -351,7 +351,7 @@ Partial Public Class Frm0000MAIN
                                 Case 1
 
                                     S_一括置換(False, Lint置換数, PstrBef, str一括A_B, bln一括全半, bln一括英字, bln一括数字, _
-                                                            bln一括カナ, bln一括文章記号, bln一括記号, bln一括スペース, Pint負荷)
+                                                            bln一括カナ, bln一括文章記号, bln一括記号, bln一括スペース, shrB処理)
 
                                     Pint件数 = Lint置換数
 
@@ -384,7 +384,7 @@ Partial Public Class Frm0000MAIN
 
                         item.SubItems(1).Text = Lint置換数.ToString
 
-                        If Not bln件数 Then
+                        If Not bln置換 Then
                             If 0 < Lint置換数 Then
                                 Pint置換ファイル数 += 1
                                 ' In count mode Pint対象ファイル数 adds up matches, not files.
@@ -422,14 +422,14 @@ Partial Public Class Frm0000MAIN
                             PstrAft = PstrBef
 
                             If PstrBef <> "" Then
-                                Select Case int検索開始位置
+                                Select Case shr置換区分
                                     Case 0
                                         If Pstr対象文字列 <> "" Then
                                             S_置換(bln大小, bln正規, PstrAft, Pstr対象文字列, Pstr置換文字列)
                                         End If
                                     Case 1
                                         S_一括置換(True, 0, PstrAft, str一括A_B, bln一括全半, bln一括英字, bln一括数字, _
-                                                                bln一括カナ, bln一括文章記号, bln一括記号, bln一括スペース, Pint負荷)
+                                                                bln一括カナ, bln一括文章記号, bln一括記号, bln一括スペース, shrB処理)
                                     Case 2
                                         If StrPTs IsNot Nothing Then
                                             For Each obj As UdtPT In StrPTs
@@ -446,10 +446,10 @@ Partial Public Class Frm0000MAIN
 
                             ' Once the confirmation dialog has returned Ignore, every remaining
                             ' file is written without asking.
-                            If bln確認 And Oldender <> Windows.Forms.DialogResult.Ignore Then
+                            If bln確認 And Rtn置換確認 <> Windows.Forms.DialogResult.Ignore Then
 
 
-                                Oldender = F_置換確認_SHOW(int検索開始位置, bln件数, str一括A_B, Pint負荷, bln確認, bln対象, _
+                                Rtn置換確認 = F_置換確認_SHOW(shr置換区分, bln置換, str一括A_B, shrB処理, bln確認, bln対象, _
                                                                 bln大小, bln正規, bln一括全半, bln一括英字, bln一括数字, _
                                                                 bln一括カナ, bln一括文章記号, bln一括記号, bln一括スペース, _
                                                                 PstrBef, PstrAft, Pstr対象文字列, Pstr置換文字列, Pstr対象)
@@ -458,7 +458,7 @@ Partial Public Class Frm0000MAIN
                                 PstrEncoding = C_Set_Get("書込エンコード")
 
 
-                                Select Case Oldender
+                                Select Case Rtn置換確認
                                     Case Windows.Forms.DialogResult.Ignore, _
                                                 Windows.Forms.DialogResult.Yes
                                         ' The backup comes before the write. A True return ends
@@ -499,7 +499,7 @@ Partial Public Class Frm0000MAIN
                                 ' With no per-file confirmation, Ignore is forced so the write
                                 ' branch below runs for every file, unless the user confirms
                                 ' cancelling.
-                                Oldender = Windows.Forms.DialogResult.Ignore
+                                Rtn置換確認 = Windows.Forms.DialogResult.Ignore
 
                                 Application.DoEvents()
 
@@ -508,7 +508,7 @@ Partial Public Class Frm0000MAIN
                                     ' Answering No puts the flag back to 1 and shows the form
                                     ' again, so the run goes on.
                                     If M_Msg("Qその他2", "処理をキャンセルしますか？", "") = MsgBoxResult.Yes Then
-                                        Oldender = Windows.Forms.DialogResult.Cancel
+                                        Rtn置換確認 = Windows.Forms.DialogResult.Cancel
                                     Else
                                         F0030CANCEL.Pshrキャンセル = 1
                                         F0030CANCEL.Show()
@@ -523,7 +523,7 @@ Partial Public Class Frm0000MAIN
                                     F0030CANCEL.Show()
                                 End If
 
-                                Select Case Oldender
+                                Select Case Rtn置換確認
                                     Case Windows.Forms.DialogResult.Ignore, _
                                                 Windows.Forms.DialogResult.Yes
                                         If F_ファイル_BACKUP(Pstr対象) Then
@@ -573,7 +573,7 @@ Partial Public Class Frm0000MAIN
 
             ' The summary runs only when the first Try finished without an Exit Sub.
             Try
-                If int検索開始位置 = 0 AndAlso Chk検索結果一覧.Checked AndAlso Not bln件数 Then
+                If shr置換区分 = 0 AndAlso Chk検索結果一覧.Checked AndAlso Not bln置換 Then
 
                     S_プレビュー_DISP("", False)
                 End If
@@ -584,7 +584,7 @@ Partial Public Class Frm0000MAIN
                     Btnテキスト出力.Enabled = False
                     M_Msg("Iその他", "置換対象がありませんでした。", "")
                 Else
-                    If bln件数 Then
+                    If bln置換 Then
                         S_Lsv対象_REFRESH()
                         M_Msg("Iその他", "置換対象ファイル " & Pint置換ファイル数 & " 個" & vbCrLf & _
                             "置換対象 " & Pint対象ファイル数 & " 件に対して置換を実行しました。", "")
@@ -597,7 +597,7 @@ Partial Public Class Frm0000MAIN
                 End If
 
                 ' Reloads the file in the preview so it shows the content just written.
-                If bln件数 And Txtフルパス.Text <> "" Then
+                If bln置換 And Txtフルパス.Text <> "" Then
                     Pstr対象 = Txtフルパス.Text
                     Txtフルパス.Clear()
                     S_プレビュー_DISP(Pstr対象, False)

@@ -355,7 +355,7 @@ Partial Public Class Frm0000MAIN
                         End If
                     Case 1 '処理2
                         Dim strTAB As String = CStr(IIf(Me.Rdb一括A.Checked = True, "A", "B"))
-                        Dim shr全半処理 As Short = 0
+                        Dim shrB処理 As Short = 0
                         Dim boo一括全半 As Boolean = Me.Rdb一括全半.Checked
                         Dim boo一括英字 As Boolean = Me.Chk一括英字.Checked
                         Dim boo一括数字 As Boolean = Me.Chk一括数字.Checked
@@ -366,16 +366,16 @@ Partial Public Class Frm0000MAIN
 
                         ' 0 for 一括大小, 1 for 一括小大, 2 otherwise.
                         If Me.Rdb一括大小.Checked = True Then
-                            shr全半処理 = 0
+                            shrB処理 = 0
                         ElseIf Me.Rdb一括小大.Checked = True Then
-                            shr全半処理 = 1
+                            shrB処理 = 1
                         Else
-                            shr全半処理 = 2
+                            shrB処理 = 2
                         End If
 
                         intカウント = intカウント + 1
                         Pint件数 = 0
-                        Call S_一括置換(False, Pint件数, Pstrプレビュー, strTAB, boo一括全半, boo一括英字, boo一括数字, boo一括カナ, boo一括文章記号, boo一括記号, boo一括スペース, shr全半処理)
+                        Call S_一括置換(False, Pint件数, Pstrプレビュー, strTAB, boo一括全半, boo一括英字, boo一括数字, boo一括カナ, boo一括文章記号, boo一括記号, boo一括スペース, shrB処理)
                     Case 2 '処理3,4,5
                         Dim Int件数 As Integer
 
@@ -452,7 +452,7 @@ Partial Public Class Frm0000MAIN
                     Case 1 '処理2
                         If Me.Chk対象強調.Checked = True Then
                             Dim strTAB As String = CStr(IIf(Me.Rdb一括A.Checked = True, "A", "B"))
-                            Dim shr全半処理 As Short = 0
+                            Dim shrB処理 As Short = 0
                             Dim boo一括全半 As Boolean = Me.Rdb一括全半.Checked
                             Dim boo一括英字 As Boolean = Me.Chk一括英字.Checked
                             Dim boo一括数字 As Boolean = Me.Chk一括数字.Checked
@@ -461,14 +461,14 @@ Partial Public Class Frm0000MAIN
                             Dim boo一括記号 As Boolean = Me.Chk一括記号.Checked
                             Dim boo一括スペース As Boolean = Me.Chk一括スペース.Checked
                             If Me.Rdb一括大小.Checked = True Then
-                                shr全半処理 = 0
+                                shrB処理 = 0
                             ElseIf Me.Rdb一括小大.Checked = True Then
-                                shr全半処理 = 1
+                                shrB処理 = 1
                             Else
-                                shr全半処理 = 2
+                                shrB処理 = 2
                             End If
 
-                            Call S_Rxt一括強調(Me, True, Me.Rxtプレビュー, Me.Rxtプレビュー.Text, "", strTAB, boo一括全半, boo一括英字, boo一括数字, boo一括カナ, boo一括文章記号, boo一括記号, boo一括スペース, shr全半処理)
+                            Call S_Rxt一括強調(Me, True, Me.Rxtプレビュー, Me.Rxtプレビュー.Text, "", strTAB, boo一括全半, boo一括英字, boo一括数字, boo一括カナ, boo一括文章記号, boo一括記号, boo一括スペース, shrB処理)
                         Else
                             Call S_Rxt強調(Me, True, Me.Rxtプレビュー, Me.Chk大小区別.Checked, Me.Chk正規表現.Checked, Me.Rxtプレビュー.Text, "", "", "", Me.Txtフルパス.Text, Nothing, True, False, 0, True, 0)
                         End If

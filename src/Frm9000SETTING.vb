@@ -329,14 +329,14 @@ Public Class Frm9000SETTING
 #Region "イベント処理　■ボタン[配色]"
     ' ■ボタン[配色]
     Private Sub Btnデフォルト_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btnデフォルト.Click
-        Dim Ptxtfile As String
+        Dim P設定名 As String
 
         ' The index follows the order the tab pages were added: 0 preview, 1 colours, 2 backup, 3
         ' startup. Reordering the tabs changes which group is reset here.
         Select Case TabSETTING.SelectedIndex
             Case 0
-                Ptxtfile = "プレビュー対象拡張子"
-                If ZCMESSAGE.M_Msg("Qその他1", (Ptxtfile & "をデフォルト設定に戻しますか？"), "") _
+                P設定名 = "プレビュー対象拡張子"
+                If ZCMESSAGE.M_Msg("Qその他1", (P設定名 & "をデフォルト設定に戻しますか？"), "") _
                                                = MsgBoxResult.Yes Then
                     ' The global is set first because S_プレビュー拡張子_SHOW rebuilds the list from it.
                     PTStr拡張子 = PTStr拡張子Def
@@ -344,8 +344,8 @@ Public Class Frm9000SETTING
                 End If
 
             Case 1
-                Ptxtfile = "ハイライト配色"
-                If ZCMESSAGE.M_Msg("Qその他1", (Ptxtfile & "をデフォルト設定に戻しますか？"), "") _
+                P設定名 = "ハイライト配色"
+                If ZCMESSAGE.M_Msg("Qその他1", (P設定名 & "をデフォルト設定に戻しますか？"), "") _
                                                = MsgBoxResult.Yes Then
                     Lbl対象1.BackColor = PTColパターン配色対象1Def
                     Lbl置換1.BackColor = PTColパターン配色置換1Def
@@ -364,8 +364,8 @@ Public Class Frm9000SETTING
                 End If
 
             Case 2
-                Ptxtfile = "バックアップ"
-                If ZCMESSAGE.M_Msg("Qその他1", (Ptxtfile & "をデフォルト設定に戻しますか？"), "") _
+                P設定名 = "バックアップ"
+                If ZCMESSAGE.M_Msg("Qその他1", (P設定名 & "をデフォルト設定に戻しますか？"), "") _
                                                = MsgBoxResult.Yes Then
                     ' Checking this option raises CheckedChanged, which disables the folder box
                     ' and enables auto-delete.
@@ -376,8 +376,8 @@ Public Class Frm9000SETTING
                 End If
 
             Case 3
-                Ptxtfile = "起動"
-                If ZCMESSAGE.M_Msg("Qその他1", (Ptxtfile & "をデフォルト設定に戻しますか？"), "") _
+                P設定名 = "起動"
+                If ZCMESSAGE.M_Msg("Qその他1", (P設定名 & "をデフォルト設定に戻しますか？"), "") _
                                                = MsgBoxResult.Yes Then
                     Chk前回タブ.Checked = True
                     ' This box is hidden but still reset here and saved on OK.

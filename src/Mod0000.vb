@@ -785,23 +785,23 @@ Module Mod0000
                                 ' branches. Moving that Select below this block would shift every
                                 ' column value.
                                 Dim iLineInStart As Integer = Rxtテキスト.GetFirstCharIndexOfCurrentLine()
-                                Dim iLineStart As Integer = 0
+                                Dim iLineEnd As Integer = 0
                                 ' The last line has no following line start, so the line text runs
                                 ' to the end of the text.
                                 If LineInStartrow = intコントロールLine数 Then
-                                    iLineStart = StrTxt前.Length
+                                    iLineEnd = StrTxt前.Length
                                 Else
                                     ' One before the next line's first character excludes the LF.
                                     ' For example, in "ab\ncd" the next line starts at 3, so the
                                     ' first line's text is "ab".
-                                    iLineStart = .GetFirstCharIndexFromLine(LineInStartrow + 1) - 1
+                                    iLineEnd = .GetFirstCharIndexFromLine(LineInStartrow + 1) - 1
                                 End If
                                 ary文字列_Start(int件数wk - 1).SubItems.AddRange(New String() {(LineInStartrow + 1).ToString _
                                                                     , (System.Text.Encoding.Default.GetByteCount(StrTxt前.Substring(iLineInStart, m.Index - iLineInStart)) + 1).ToString _
                                                                     , (System.Text.Encoding.Default.GetByteCount(StrTxt前.Substring(0, m.Index)) + 1).ToString _
                                                                     , (m.Index - iLineInStart + 1).ToString _
                                                                     , (m.Index + 1).ToString _
-                                                                    , StrTxt前.Substring(iLineInStart, iLineStart - iLineInStart) _
+                                                                    , StrTxt前.Substring(iLineInStart, iLineEnd - iLineInStart) _
                                                                     , StrFileName _
                                                                     , m.Length.ToString})
                             Catch ex As Exception
