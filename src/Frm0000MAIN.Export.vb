@@ -22,12 +22,12 @@ Partial Public Class Frm0000MAIN
         End If
 
         Try
-            SaveFileDialog1.InitialDirectory = ZCCOMMON.C_Set_Get("検索結果一覧出力フォルダ名")
-            SaveFileDialog1.FileName = ZCCOMMON.C_Set_Get("検索結果一覧出力ファイル名")
+            SaveFileDialog1.InitialDirectory = ZCCOMMON.C_Set_Get(Ps.C0O検索結果一覧出力フォルダ名)
+            SaveFileDialog1.FileName = ZCCOMMON.C_Set_Get(Ps.C0P検索結果一覧出力ファイル名)
             If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim FI出力ファイル情報 As FileInfo = New FileInfo(SaveFileDialog1.FileName)
-                ZCCOMMON.C_XML_Write("検索結果一覧出力フォルダ名", FI出力ファイル情報.DirectoryName, False)
-                ZCCOMMON.C_XML_Write("検索結果一覧出力ファイル名", FI出力ファイル情報.Name, False)
+                ZCCOMMON.C_XML_Write(Ps.C0O検索結果一覧出力フォルダ名, FI出力ファイル情報.DirectoryName, False)
+                ZCCOMMON.C_XML_Write(Ps.C0P検索結果一覧出力ファイル名, FI出力ファイル情報.Name, False)
                 ' Paired with the call in Finally. That call also runs when the dialog is
                 ' cancelled, so it can run without this one.
                 S_二重実行防止(Me, 0, False)
@@ -159,7 +159,7 @@ Partial Public Class Frm0000MAIN
                 Next
 
                 '▼テキスト書込
-                Call F_ファイル_WRITE(S_項目.ToString, SaveFileDialog1.FileName, ZCCOMMON.C_Set_Get("書込エンコード"))
+                Call F_ファイル_WRITE(S_項目.ToString, SaveFileDialog1.FileName, ZCCOMMON.C_Set_Get(Ps.C06書込エンコード))
                 Pgb処理.Visible = False
                 ' Opens the written file with the program Windows associates with its extension.
                 Diagnostics.Process.Start(SaveFileDialog1.FileName)

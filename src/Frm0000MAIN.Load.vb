@@ -17,17 +17,17 @@ Partial Public Class Frm0000MAIN
 
 
         'オプションの設定
-        pcol(0) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get("パターン配色対象1"))
-        pcol(1) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get("パターン配色対象2"))
-        pcol(2) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get("パターン配色対象3"))
-        pcol(3) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get("パターン配色対象4"))
-        pcol(4) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get("パターン配色対象5"))
+        pcol(0) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get(Ps.C31パターン配色対象1))
+        pcol(1) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get(Ps.C31パターン配色対象2))
+        pcol(2) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get(Ps.C31パターン配色対象3))
+        pcol(3) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get(Ps.C31パターン配色対象4))
+        pcol(4) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get(Ps.C31パターン配色対象5))
 
-        rcol(0) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get("パターン配色置換1"))
-        rcol(1) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get("パターン配色置換2"))
-        rcol(2) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get("パターン配色置換3"))
-        rcol(3) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get("パターン配色置換4"))
-        rcol(4) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get("パターン配色置換5"))
+        rcol(0) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get(Ps.C32パターン配色置換1))
+        rcol(1) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get(Ps.C32パターン配色置換2))
+        rcol(2) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get(Ps.C32パターン配色置換3))
+        rcol(3) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get(Ps.C32パターン配色置換4))
+        rcol(4) = System.Drawing.ColorTranslator.FromHtml(ZCCOMMON.C_Set_Get(Ps.C32パターン配色置換5))
 
         'rowループ
         For Each Rw As DataGridViewRow In Dgvパターン.Rows
@@ -291,25 +291,25 @@ Partial Public Class Frm0000MAIN
             ' loaded here.
             ZCCOMMON.C_XML_Read()                                   '設定値読込み
 
-            If ZCCOMMON.C_Set_Get("プレビュー") = "0" Then
+            If ZCCOMMON.C_Set_Get(Ps.C03プレビュー) = "0" Then
                 Tsmプレビュー.Text = "プレビューOFF(&P)"
             End If
 
             '画面設定読込
-            If ZCCOMMON.C_Set_Get("画面高さ") <> "" Then Me.Height = ZCVALOPE.V_ToInt(ZCCOMMON.C_Set_Get("画面高さ"))
-            If ZCCOMMON.C_Set_Get("画面幅") <> "" Then Me.Width = ZCVALOPE.V_ToInt(ZCCOMMON.C_Set_Get("画面幅"))
+            If ZCCOMMON.C_Set_Get(Ps.C0G画面高さ) <> "" Then Me.Height = ZCVALOPE.V_ToInt(ZCCOMMON.C_Set_Get(Ps.C0G画面高さ))
+            If ZCCOMMON.C_Set_Get(Ps.C0H画面幅) <> "" Then Me.Width = ZCVALOPE.V_ToInt(ZCCOMMON.C_Set_Get(Ps.C0H画面幅))
             ' The stored integer is cast to FormWindowState, where 0 is Normal, 1 is Minimized and
             ' 2 is Maximized.
-            If ZCCOMMON.C_Set_Get("画面状態") <> "" Then Me.WindowState = CType(ZCVALOPE.V_ToInt(ZCCOMMON.C_Set_Get("画面状態")), FormWindowState)
+            If ZCCOMMON.C_Set_Get(Ps.C0F画面状態) <> "" Then Me.WindowState = CType(ZCVALOPE.V_ToInt(ZCCOMMON.C_Set_Get(Ps.C0F画面状態)), FormWindowState)
 
             '左幅
-            If ZCCOMMON.C_Set_Get("左幅") <> "" Then Me.SpcForm.SplitterDistance = ZCVALOPE.V_ToInt(ZCCOMMON.C_Set_Get("左幅"))
+            If ZCCOMMON.C_Set_Get(Ps.C0I左幅) <> "" Then Me.SpcForm.SplitterDistance = ZCVALOPE.V_ToInt(ZCCOMMON.C_Set_Get(Ps.C0I左幅))
             '左上高さ
-            If ZCCOMMON.C_Set_Get("左上高さ") <> "" Then Me.SpcLeft.SplitterDistance = ZCVALOPE.V_ToInt(ZCCOMMON.C_Set_Get("左上高さ"))
+            If ZCCOMMON.C_Set_Get(Ps.C0K左上高さ) <> "" Then Me.SpcLeft.SplitterDistance = ZCVALOPE.V_ToInt(ZCCOMMON.C_Set_Get(Ps.C0K左上高さ))
             '右上高さ
-            If ZCCOMMON.C_Set_Get("右上高さ") <> "" Then Me.SpcRight.SplitterDistance = ZCVALOPE.V_ToInt(ZCCOMMON.C_Set_Get("右上高さ"))
+            If ZCCOMMON.C_Set_Get(Ps.C0L右上高さ) <> "" Then Me.SpcRight.SplitterDistance = ZCVALOPE.V_ToInt(ZCCOMMON.C_Set_Get(Ps.C0L右上高さ))
             '対象高さ
-            If ZCCOMMON.C_Set_Get("対象高さ") <> "" Then Me.SpcMoji.SplitterDistance = ZCVALOPE.V_ToInt(ZCCOMMON.C_Set_Get("対象高さ"))
+            If ZCCOMMON.C_Set_Get(Ps.C0M対象高さ) <> "" Then Me.SpcMoji.SplitterDistance = ZCVALOPE.V_ToInt(ZCCOMMON.C_Set_Get(Ps.C0M対象高さ))
             'プレビューファーストセットアップ
             S_プレビュー_SHOW()
 
@@ -321,7 +321,7 @@ Partial Public Class Frm0000MAIN
 
             ' Only the exact text "False" unchecks the box; any other stored value leaves it as
             ' designed.
-            If ZCCOMMON.C_Set_Get("検索結果一覧") = "False" Then
+            If ZCCOMMON.C_Set_Get(Ps.C0N検索結果一覧) = "False" Then
                 Chk検索結果一覧.Checked = False
             End If
 
@@ -330,17 +330,17 @@ Partial Public Class Frm0000MAIN
 
             ' Only the first target colour is tested. When it is blank, all ten defaults are
             ' written; when it is set, none are, even if another colour key is blank.
-            If ZCCOMMON.C_Set_Get("パターン配色対象1") = "" Then                                      '初期値がなければ... 
-                ZCCOMMON.C_XML_Write("パターン配色対象1", ColorTranslator.ToHtml(PTColパターン配色対象1Def), False)
-                ZCCOMMON.C_XML_Write("パターン配色対象2", ColorTranslator.ToHtml(PTColパターン配色対象2Def), False)
-                ZCCOMMON.C_XML_Write("パターン配色対象3", ColorTranslator.ToHtml(PTColパターン配色対象3Def), False)
-                ZCCOMMON.C_XML_Write("パターン配色対象4", ColorTranslator.ToHtml(PTColパターン配色対象4Def), False)
-                ZCCOMMON.C_XML_Write("パターン配色対象5", ColorTranslator.ToHtml(PTColパターン配色対象5Def), False)
-                ZCCOMMON.C_XML_Write("パターン配色置換1", ColorTranslator.ToHtml(PTColパターン配色置換1Def), False)
-                ZCCOMMON.C_XML_Write("パターン配色置換2", ColorTranslator.ToHtml(PTColパターン配色置換2Def), False)
-                ZCCOMMON.C_XML_Write("パターン配色置換3", ColorTranslator.ToHtml(PTColパターン配色置換3Def), False)
-                ZCCOMMON.C_XML_Write("パターン配色置換4", ColorTranslator.ToHtml(PTColパターン配色置換4Def), False)
-                ZCCOMMON.C_XML_Write("パターン配色置換5", ColorTranslator.ToHtml(PTColパターン配色置換5Def), False)
+            If ZCCOMMON.C_Set_Get(Ps.C31パターン配色対象1) = "" Then                                      '初期値がなければ... 
+                ZCCOMMON.C_XML_Write(Ps.C31パターン配色対象1, ColorTranslator.ToHtml(PTColパターン配色対象1Def), False)
+                ZCCOMMON.C_XML_Write(Ps.C31パターン配色対象2, ColorTranslator.ToHtml(PTColパターン配色対象2Def), False)
+                ZCCOMMON.C_XML_Write(Ps.C31パターン配色対象3, ColorTranslator.ToHtml(PTColパターン配色対象3Def), False)
+                ZCCOMMON.C_XML_Write(Ps.C31パターン配色対象4, ColorTranslator.ToHtml(PTColパターン配色対象4Def), False)
+                ZCCOMMON.C_XML_Write(Ps.C31パターン配色対象5, ColorTranslator.ToHtml(PTColパターン配色対象5Def), False)
+                ZCCOMMON.C_XML_Write(Ps.C32パターン配色置換1, ColorTranslator.ToHtml(PTColパターン配色置換1Def), False)
+                ZCCOMMON.C_XML_Write(Ps.C32パターン配色置換2, ColorTranslator.ToHtml(PTColパターン配色置換2Def), False)
+                ZCCOMMON.C_XML_Write(Ps.C32パターン配色置換3, ColorTranslator.ToHtml(PTColパターン配色置換3Def), False)
+                ZCCOMMON.C_XML_Write(Ps.C32パターン配色置換4, ColorTranslator.ToHtml(PTColパターン配色置換4Def), False)
+                ZCCOMMON.C_XML_Write(Ps.C32パターン配色置換5, ColorTranslator.ToHtml(PTColパターン配色置換5Def), False)
 
             End If
 
@@ -349,7 +349,7 @@ Partial Public Class Frm0000MAIN
             Me.Show()
 
             'タブ前回
-            Select Case ZCCOMMON.C_Set_Get("前回タブ")
+            Select Case ZCCOMMON.C_Set_Get(Ps.C0E前回タブ)
                 Case "1"
                     TabMAIN.SelectedIndex = 1
                 Case "2"

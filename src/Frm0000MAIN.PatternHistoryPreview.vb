@@ -11,14 +11,14 @@ Partial Public Class Frm0000MAIN
 
         ' The values mean: "False" or "0" is no backup, "2" is the last backup folder, "3" is the
         ' configured folder, and anything else is the default folder under the application folder.
-        Select Case C_Set_Get("バックアップ")
+        Select Case C_Set_Get(Ps.C0Aバックアップ)
             Case "False", "0"
                 M_Msg("Iその他", "現在の設定はバックアップ「しない」に設定されています。", "")
                 Exit Sub
             Case "2"
-                strBKPath = C_Set_Get("最終バックアップフォルダ")
+                strBKPath = C_Set_Get(Ps.C0C最終バックアップフォルダ)
             Case "3"
-                strBKPath = C_Set_Get("バックアップフォルダ")
+                strBKPath = C_Set_Get(Ps.C0Bバックアップフォルダ)
             Case Else
                 strBKPath = PTstrAPPF & PTstrBKUP
         End Select
@@ -98,7 +98,7 @@ Partial Public Class Frm0000MAIN
     Private Sub Dgvパターン_Enter(sender As Object, e As EventArgs) Handles Dgvパターン.Enter
         Dim Dgv As DataGridView = DirectCast(sender, DataGridView)
         ' Restores the IME mode saved when the grid was last left.
-        If C_Set_Get("IMEモード") <> "" Then Dgv.ImeMode = CInt(C_Set_Get("IMEモード"))
+        If C_Set_Get(Ps.C08IMEモード) <> "" Then Dgv.ImeMode = CInt(C_Set_Get(Ps.C08IMEモード))
     End Sub
 
     Private Sub Dgvパターン_KeyDown(sender As Object, e As KeyEventArgs) Handles Dgvパターン.KeyDown
@@ -139,7 +139,7 @@ Partial Public Class Frm0000MAIN
 
     Private Sub Dgvパターン_Leave(sender As Object, e As EventArgs) Handles Dgvパターン.Leave
         Dim Dgv As DataGridView = DirectCast(sender, DataGridView)
-        Call C_XML_Write("IMEモード", Dgv.ImeMode, False)
+        Call C_XML_Write(Ps.C08IMEモード, Dgv.ImeMode, False)
     End Sub
 
     Private Sub Dgvパターン_RowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs) Handles Dgvパターン.RowsRemoved
@@ -301,13 +301,13 @@ Partial Public Class Frm0000MAIN
         ' Choosing a read encoding also sets the write encoding to the same index. The preview is
         ' then reread with the new encoding.
         Cmb書込エンコード.SelectedIndex = Cmb読込エンコード.SelectedIndex
-        C_XML_Write("読込エンコード", Cmb読込エンコード.SelectedIndex.ToString, False)
+        C_XML_Write(Ps.C05読込エンコード, Cmb読込エンコード.SelectedIndex.ToString, False)
         Call S_プレビュー_DISP(Txtフルパス.Text, True)
         Pflg処理 = False
     End Sub
 
     Private Sub Cmb書込エンコード_SelectedIndexChanged(sender As Object, e As EventArgs)
-        C_XML_Write("書込エンコード", Cmb書込エンコード.SelectedIndex.ToString, False)
+        C_XML_Write(Ps.C06書込エンコード, Cmb書込エンコード.SelectedIndex.ToString, False)
 
         Select Case Cmb書込エンコード.SelectedIndex
             ' The BOM option is offered only for write-encoding indices 2, 8 and 9.
@@ -319,7 +319,7 @@ Partial Public Class Frm0000MAIN
     End Sub
 
     Private Sub Cmb書込改行コード_SelectedIndexChanged(sender As Object, e As EventArgs)
-        C_XML_Write("書込改行コード", Cmb書込改行コード.SelectedIndex.ToString, False)
+        C_XML_Write(Ps.C07書込改行コード, Cmb書込改行コード.SelectedIndex.ToString, False)
     End Sub
 
 #End Region

@@ -4,12 +4,12 @@ Partial Public Class Frm0000MAIN
     Private Sub Tsmフォルダ追加_Click(sender As Object, e As EventArgs)
         Try
 
-            FolderBrowserDialog1.SelectedPath = C_Set_Get("フォルダパス")
+            FolderBrowserDialog1.SelectedPath = C_Set_Get(Ps.C02フォルダパス)
             If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Pflg処理 = True
 
                 ' The chosen folder is saved before listing, so it is kept even if listing fails.
-                C_XML_Write("フォルダパス", FolderBrowserDialog1.SelectedPath, False)
+                C_XML_Write(Ps.C02フォルダパス, FolderBrowserDialog1.SelectedPath, False)
 
                 Dim intファイル数 As Integer = 0
                 Dim sFiles() As String = Nothing
@@ -250,7 +250,7 @@ Partial Public Class Frm0000MAIN
                 ' The bulk confirmation is asked only when replacing without per-file
                 ' confirmation. Differing read and write encodings get a stronger warning.
                 If bln置換 And Not bln確認 Then
-                    If C_Set_Get("読込エンコード") <> C_Set_Get("書込エンコード") Then
+                    If C_Set_Get(Ps.C05読込エンコード) <> C_Set_Get(Ps.C06書込エンコード) Then
                         If MsgBoxResult.Yes _
                                 <> M_Msg("Qその他2", "読込エンコードと書込エンコードが異なります。" & vbCrLf & "選択ファイルの置換を実行しますか？", "") Then
                             Exit Sub
@@ -311,7 +311,7 @@ Partial Public Class Frm0000MAIN
 
                         ' A True return means the read failed. It ends the whole run rather than
                         ' skipping the file, and Finally still runs.
-                        If F_ファイル_READ(PstrBef, Pstr対象, C_Set_Get("読込エンコード")) Then
+                        If F_ファイル_READ(PstrBef, Pstr対象, C_Set_Get(Ps.C05読込エンコード)) Then
                             Exit Sub
                         End If
 
@@ -455,7 +455,7 @@ Partial Public Class Frm0000MAIN
                                                                 PstrBef, PstrAft, Pstr対象文字列, Pstr置換文字列, Pstr対象)
 
                                 ' The write encoding is read for each file, just before the write.
-                                PstrEncoding = C_Set_Get("書込エンコード")
+                                PstrEncoding = C_Set_Get(Ps.C06書込エンコード)
 
 
                                 Select Case Rtn置換確認
@@ -516,7 +516,7 @@ Partial Public Class Frm0000MAIN
                                 End If
                                 ' First file only: the cancel form is shown here, in the same way
                                 ' as in count mode.
-                                PstrEncoding = C_Set_Get("書込エンコード")
+                                PstrEncoding = C_Set_Get(Ps.C06書込エンコード)
 
                                 If F0030CANCEL.Pshrキャンセル = 0 Then
                                     F0030CANCEL.Pshrキャンセル = 1
@@ -757,7 +757,7 @@ Partial Public Class Frm0000MAIN
     Private Sub Txt_Leave(sender As Object, e As EventArgs) Handles Txt対象.Leave, Txt置換.Leave
         Dim Txt As TextBox = DirectCast(sender, TextBox)
         ' The IME mode is saved on leaving and restored in Txt_Enter.
-        C_XML_Write("IMEモード", Txt.ImeMode, False)
+        C_XML_Write(Ps.C08IMEモード, Txt.ImeMode, False)
 
         If Txt.Name = "Txt対象" Then
             ' A recount happens only if the text changed since Txt_Enter saved it.
@@ -776,8 +776,8 @@ Partial Public Class Frm0000MAIN
     Private Sub Txt_Enter(sender As Object, e As EventArgs) Handles Txt対象.Enter, Txt置換.Enter
         Dim Txt As TextBox = DirectCast(sender, TextBox)
 
-        If C_Set_Get("IMEモード") <> "" Then
-            Txt.ImeMode = C_Set_Get("IMEモード")
+        If C_Set_Get(Ps.C08IMEモード) <> "" Then
+            Txt.ImeMode = C_Set_Get(Ps.C08IMEモード)
         End If
 
         If Txt.Name = "Txt対象" Then

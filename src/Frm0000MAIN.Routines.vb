@@ -225,13 +225,13 @@ Partial Public Class Frm0000MAIN
         Try
             ' A missing or non-numeric setting, or an index outside the list, throws and falls
             ' back to index 0.
-            Me.Cmb読込エンコード.SelectedIndex = Integer.Parse(C_Set_Get("読込エンコード"))
+            Me.Cmb読込エンコード.SelectedIndex = Integer.Parse(C_Set_Get(Ps.C05読込エンコード))
         Catch ex As Exception
             '読込は初期値0（既定のエンコード）
             Me.Cmb読込エンコード.SelectedIndex = 0
         End Try
         Try
-            Me.Cmb書込エンコード.SelectedIndex = Integer.Parse(C_Set_Get("書込エンコード"))
+            Me.Cmb書込エンコード.SelectedIndex = Integer.Parse(C_Set_Get(Ps.C06書込エンコード))
         Catch ex As Exception
             '書込は初期値0（既定のエンコード）
             Me.Cmb書込エンコード.SelectedIndex = 0
@@ -243,7 +243,7 @@ Partial Public Class Frm0000MAIN
         Try
             ' The same fallback applies when the saved line-ending index is missing or out of
             ' range.
-            Me.Cmb書込改行コード.SelectedIndex = Integer.Parse(C_Set_Get("書込改行コード"))
+            Me.Cmb書込改行コード.SelectedIndex = Integer.Parse(C_Set_Get(Ps.C07書込改行コード))
         Catch ex As Exception
             '書込は初期値0
             Me.Cmb書込改行コード.SelectedIndex = 0

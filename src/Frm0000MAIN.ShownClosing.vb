@@ -18,14 +18,14 @@ Partial Public Class Frm0000MAIN
 
 #Region "初期処理"
             '置換・一括処理定義-拡張子設定
-            If ZCCOMMON.C_Set_Get("拡張子") <> "" Then
-                PTStr拡張子 = ZCCOMMON.C_Set_Get("拡張子")
+            If ZCCOMMON.C_Set_Get(Ps.C01拡張子) <> "" Then
+                PTStr拡張子 = ZCCOMMON.C_Set_Get(Ps.C01拡張子)
             End If
             Call S_拡張子_Set()
 
 #Region "処理対象"
             '追加更新-対象追加
-            If ZCCOMMON.C_Set_Get("対象追加") = "False" Then
+            If ZCCOMMON.C_Set_Get(Ps.C04対象追加) = "False" Then
                 Chk対象追加.Checked = False
             End If
             'ラジオボタン設定
@@ -35,99 +35,99 @@ Partial Public Class Frm0000MAIN
 
 #Region "対象読込"
             '対象読込-最新確認
-            If ZCCOMMON.C_Set_Get("最新確認") = "False" Then
+            If ZCCOMMON.C_Set_Get(Ps.C09最新確認) = "False" Then
                 Tsm最新確認.Checked = False
             End If
 #End Region
 
 #Region "置換処理"
             '置換定義-同じなら置換するを解除
-            If ZCCOMMON.C_Set_Get("置換確認") = "False" Then
+            If ZCCOMMON.C_Set_Get(Ps.C10置換確認) = "False" Then
                 Chk置換確認.Checked = False
             End If
             'chk置換する対象限定-チェック
-            If ZCCOMMON.C_Set_Get("置換対象") = "True" Then
+            If ZCCOMMON.C_Set_Get(Ps.C11置換対象) = "True" Then
                 Chk置換対象.Checked = True
             End If
             'chk指定文字列-チェック
-            If ZCCOMMON.C_Set_Get("大小区別") = "False" Then
+            If ZCCOMMON.C_Set_Get(Ps.C12大小区別) = "False" Then
                 Chk大小区別.Checked = False
             End If
             'Rdb正規表現を使用-チェック
-            If ZCCOMMON.C_Set_Get("正規表現") = "True" Then
+            If ZCCOMMON.C_Set_Get(Ps.C13正規表現) = "True" Then
                 Chk正規表現.Checked = True
             End If
             'Chk対象強表示
-            If ZCCOMMON.C_Set_Get("対象強調") = "False" Then
+            If ZCCOMMON.C_Set_Get(Ps.C14対象強調) = "False" Then
                 Chk対象強調.Checked = False
             End If
             'チェックリスト版の強調表示回数設定
-            If ZCCOMMON.C_Set_Get("MAX強調") <> "" Then
-                TxtMAX強調.Text = ZCCOMMON.C_Set_Get("MAX強調")
+            If ZCCOMMON.C_Set_Get(Ps.C15MAX強調) <> "" Then
+                TxtMAX強調.Text = ZCCOMMON.C_Set_Get(Ps.C15MAX強調)
             End If
 #End Region
 
 #Region "一括処理"
             ' Only "B" is tested, and close writes "A" or "B".
-            If ZCCOMMON.C_Set_Get("一括処理") = "B" Then
+            If ZCCOMMON.C_Set_Get(Ps.C20一括処理) = "B" Then
                 Rdb一括B.Checked = True
             End If
-            If ZCCOMMON.C_Set_Get("一括全半") = "False" Then
+            If ZCCOMMON.C_Set_Get(Ps.C22一括全半) = "False" Then
                 Rdb一括半全.Checked = True
             End If
             'chk英字-チェック
-            If ZCCOMMON.C_Set_Get("一括英字") = "True" Then
+            If ZCCOMMON.C_Set_Get(Ps.C23一括英字) = "True" Then
                 Chk一括英字.Checked = True
             End If
             'chk数字-チェック
-            If ZCCOMMON.C_Set_Get("一括数字") = "True" Then
+            If ZCCOMMON.C_Set_Get(Ps.C24一括数字) = "True" Then
                 Chk一括数字.Checked = True
             End If
             'chkNKカナ-チェック
-            If ZCCOMMON.C_Set_Get("一括カナ") = "True" Then
+            If ZCCOMMON.C_Set_Get(Ps.C25一括カナ) = "True" Then
                 Chk一括カナ.Checked = True
             End If
             'chk文章記号-チェック
-            If ZCCOMMON.C_Set_Get("一括文章記号") = "True" Then
+            If ZCCOMMON.C_Set_Get(Ps.C26一括文章記号) = "True" Then
                 Chk一括文章記号.Checked = True
             End If
             'chk記号-チェック
-            If ZCCOMMON.C_Set_Get("一括記号") = "True" Then
+            If ZCCOMMON.C_Set_Get(Ps.C27一括記号) = "True" Then
                 Chk一括記号.Checked = True
             End If
             'chkスペース-チェック
-            If ZCCOMMON.C_Set_Get("一括スペース") = "True" Then
+            If ZCCOMMON.C_Set_Get(Ps.C28一括スペース) = "True" Then
                 Chk一括スペース.Checked = True
             End If
 #End Region
 
 #Region "出力"
             '出力-同一行出力
-            If ZCCOMMON.C_Set_Get("同一行出力") = "True" Then
+            If ZCCOMMON.C_Set_Get(Ps.C0Q同一行出力) = "True" Then
                 Chk同一行出力.Checked = True
             End If
-            If ZCCOMMON.C_Set_Get("該当行のみ") = "True" Then
+            If ZCCOMMON.C_Set_Get(Ps.C0R該当行のみ) = "True" Then
                 Chk該当行のみ.Checked = True
             End If
 #End Region
 
 #Region "CSVオプション"
             'ダブルクォーテーション
-            If ZCCOMMON.C_Set_Get("ダブルクォーテ") = "False" Then
+            If ZCCOMMON.C_Set_Get(Ps.C0Sダブルクォーテ) = "False" Then
                 Chkダブルクォーテーション.Checked = False
             End If
             '区切り文字
-            If ZCCOMMON.C_Set_Get("カンマ区切り") = "False" Then
+            If ZCCOMMON.C_Set_Get(Ps.C0Tカンマ区切り) = "False" Then
                 Rdbタブ区切り.Checked = True
             End If
             'BOM削除
-            If ZCCOMMON.C_Set_Get("BOM削除") = "True" Then
+            If ZCCOMMON.C_Set_Get(Ps.C0UBOM削除) = "True" Then
                 ChkBOM.Checked = True
             End If
 #End Region
 
 #Region "他ソフト連携"
-            If ZCCOMMON.C_Set_Get("送るメニュー") = "True" Then
+            If ZCCOMMON.C_Set_Get(Ps.C0V送るメニュー) = "True" Then
                 Tsm送る.Checked = True
             End If
 #End Region
@@ -135,7 +135,7 @@ Partial Public Class Frm0000MAIN
 #End Region
 
             '一括処理Ｂ
-            Select Case ZCCOMMON.C_Set_Get("一括B処理")
+            Select Case ZCCOMMON.C_Set_Get(Ps.C29一括B処理)
                 ' These must match the codes written on close: "1", "2", and "0" for the rest. A
                 ' missing or unknown value selects 大小.
                 Case "1"
@@ -224,74 +224,74 @@ Partial Public Class Frm0000MAIN
     Private Sub Frm0000MAIN_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 #Region "プレビュー位置"
         'プレビューの状態
-        Call ZCCOMMON.C_XML_Write("プレビュー", _
+        Call ZCCOMMON.C_XML_Write(Ps.C03プレビュー, _
                                     IIf(Tsmプレビュー.Text = "プレビューON(&P)", 0, 1), False)
 #End Region
 
 #Region "処理対象"
         '追加更新-対象追加
-        Call ZCCOMMON.C_XML_Write("対象追加", CStr(Chk対象追加.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C04対象追加, CStr(Chk対象追加.Checked), False)
         '追加更新-読込エンコード
-        Call ZCCOMMON.C_XML_Write("読込エンコード", Cmb読込エンコード.SelectedIndex.ToString, False)
+        Call ZCCOMMON.C_XML_Write(Ps.C05読込エンコード, Cmb読込エンコード.SelectedIndex.ToString, False)
         '追加更新-書込エンコード
-        Call ZCCOMMON.C_XML_Write("書込エンコード", Cmb書込エンコード.SelectedIndex.ToString, False)
+        Call ZCCOMMON.C_XML_Write(Ps.C06書込エンコード, Cmb書込エンコード.SelectedIndex.ToString, False)
         '追加更新-書込改行コード
-        Call ZCCOMMON.C_XML_Write("書込改行コード", Cmb書込改行コード.SelectedIndex.ToString, False)
+        Call ZCCOMMON.C_XML_Write(Ps.C07書込改行コード, Cmb書込改行コード.SelectedIndex.ToString, False)
         'Imeモードを設定変更ありに
-        If ZCCOMMON.C_Set_Get("IMEモード") = "0" Then
+        If ZCCOMMON.C_Set_Get(Ps.C08IMEモード) = "0" Then
             ' Only "0" is replaced by "4", and any other IME setting is kept.
-            Call ZCCOMMON.C_XML_Write("IMEモード", "4", False)
+            Call ZCCOMMON.C_XML_Write(Ps.C08IMEモード, "4", False)
         End If
 #End Region
 
 #Region "対象読込"
         '対象読込-最新確認
-        Call ZCCOMMON.C_XML_Write("最新確認", CStr(Tsm最新確認.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C09最新確認, CStr(Tsm最新確認.Checked), False)
         '前回選択タブ
-        If ZCCOMMON.C_Set_Get("前回タブ") <> "-1" Then
+        If ZCCOMMON.C_Set_Get(Ps.C0E前回タブ) <> "-1" Then
             ' A stored "-1" means the tab is not remembered, and it is left as it is.
-            Call ZCCOMMON.C_XML_Write("前回タブ", TabMAIN.SelectedIndex.ToString, False)
+            Call ZCCOMMON.C_XML_Write(Ps.C0E前回タブ, TabMAIN.SelectedIndex.ToString, False)
         End If
 #End Region
 
 #Region "画面位置"
         '画面状態
-        Call ZCCOMMON.C_XML_Write("画面状態", Me.WindowState.GetHashCode.ToString, False)
+        Call ZCCOMMON.C_XML_Write(Ps.C0F画面状態, Me.WindowState.GetHashCode.ToString, False)
 
         'フォームサイズ
         If Me.WindowState = System.Windows.Forms.FormWindowState.Normal Then
             ' Size is saved only in the Normal state, so a maximized or minimized size does not
             ' replace the restored one.
-            Call ZCCOMMON.C_XML_Write("画面高さ", Me.Height.ToString, False)
-            Call ZCCOMMON.C_XML_Write("画面幅", Me.Width.ToString, False)
+            Call ZCCOMMON.C_XML_Write(Ps.C0G画面高さ, Me.Height.ToString, False)
+            Call ZCCOMMON.C_XML_Write(Ps.C0H画面幅, Me.Width.ToString, False)
         End If
 
         '開いているファイル幅
-        Call ZCCOMMON.C_XML_Write("左幅", SpcForm.SplitterDistance.ToString, False)
+        Call ZCCOMMON.C_XML_Write(Ps.C0I左幅, SpcForm.SplitterDistance.ToString, False)
         '置換・一括処理定義の幅
-        Call ZCCOMMON.C_XML_Write("左上高さ", SpcLeft.SplitterDistance.ToString, False)
+        Call ZCCOMMON.C_XML_Write(Ps.C0K左上高さ, SpcLeft.SplitterDistance.ToString, False)
         '履歴の幅
-        Call ZCCOMMON.C_XML_Write("右上高さ", SpcRight.SplitterDistance.ToString, False)
+        Call ZCCOMMON.C_XML_Write(Ps.C0L右上高さ, SpcRight.SplitterDistance.ToString, False)
         '履歴の幅
-        Call ZCCOMMON.C_XML_Write("対象高さ", SpcMoji.SplitterDistance.ToString, False)
+        Call ZCCOMMON.C_XML_Write(Ps.C0M対象高さ, SpcMoji.SplitterDistance.ToString, False)
 #End Region
 
 #Region "処理対象"
 #Region "対象オプション"
         '検索対象対象一覧
-        Call ZCCOMMON.C_XML_Write("検索結果一覧", CStr(Chk検索結果一覧.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C0N検索結果一覧, CStr(Chk検索結果一覧.Checked), False)
         '出力-同一行出力
-        Call ZCCOMMON.C_XML_Write("同一行出力", CStr(Chk同一行出力.Checked), False)
-        Call ZCCOMMON.C_XML_Write("該当行のみ", CStr(Chk該当行のみ.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C0Q同一行出力, CStr(Chk同一行出力.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C0R該当行のみ, CStr(Chk該当行のみ.Checked), False)
 #End Region
 
 #Region "CSVオプション"
-        Call ZCCOMMON.C_XML_Write("ダブルクォーテ", CStr(Chkダブルクォーテーション.Checked), False)
-        Call ZCCOMMON.C_XML_Write("カンマ区切り", CStr(Rdbカンマ区切り.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C0Sダブルクォーテ, CStr(Chkダブルクォーテーション.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C0Tカンマ区切り, CStr(Rdbカンマ区切り.Checked), False)
         'BOM削除
-        Call ZCCOMMON.C_XML_Write("BOM削除", CStr(ChkBOM.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C0UBOM削除, CStr(ChkBOM.Checked), False)
         '送るメニュー
-        Call ZCCOMMON.C_XML_Write("送るメニュー", CStr(Tsm送る.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C0V送るメニュー, CStr(Tsm送る.Checked), False)
 #End Region
 
 #End Region
@@ -299,44 +299,44 @@ Partial Public Class Frm0000MAIN
 #Region "置換処理"
 #Region "置換定義"
         '置換-同じなら置換するを解除
-        Call ZCCOMMON.C_XML_Write("置換確認", CStr(Chk置換確認.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C10置換確認, CStr(Chk置換確認.Checked), False)
         '置換-置換する対象だけ
-        Call ZCCOMMON.C_XML_Write("置換対象", CStr(Chk置換対象.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C11置換対象, CStr(Chk置換対象.Checked), False)
         '置換-大小区別
-        Call ZCCOMMON.C_XML_Write("大小区別", CStr(Chk大小区別.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C12大小区別, CStr(Chk大小区別.Checked), False)
         'Rdb正規表現を使用-チェック
-        Call ZCCOMMON.C_XML_Write("正規表現", CStr(Chk正規表現.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C13正規表現, CStr(Chk正規表現.Checked), False)
         '置換-対象強調
-        Call ZCCOMMON.C_XML_Write("対象強調", CStr(Chk対象強調.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C14対象強調, CStr(Chk対象強調.Checked), False)
         '置換-MAX強調
-        Call ZCCOMMON.C_XML_Write("MAX強調", CStr(ZCVALOPE.V_ToInt(TxtMAX強調.Text)), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C15MAX強調, CStr(ZCVALOPE.V_ToInt(TxtMAX強調.Text)), False)
 
 #End Region
 
 #Region "一括処理"
-        Call ZCCOMMON.C_XML_Write("一括処理", IIf(Rdb一括A.Checked, "A", "B"), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C20一括処理, IIf(Rdb一括A.Checked, "A", "B"), False)
         '一括処理-全半
-        Call ZCCOMMON.C_XML_Write("一括全半", CStr(Rdb一括全半.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C22一括全半, CStr(Rdb一括全半.Checked), False)
         '一括処理-英字
-        Call ZCCOMMON.C_XML_Write("一括英字", CStr(Chk一括英字.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C23一括英字, CStr(Chk一括英字.Checked), False)
         '一括処理-数字
-        Call ZCCOMMON.C_XML_Write("一括数字", CStr(Chk一括数字.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C24一括数字, CStr(Chk一括数字.Checked), False)
         '一括処理-ＮＫカナ
-        Call ZCCOMMON.C_XML_Write("一括カナ", CStr(Chk一括カナ.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C25一括カナ, CStr(Chk一括カナ.Checked), False)
         '一括処理-特殊文字１
-        Call ZCCOMMON.C_XML_Write("一括文章記号", CStr(Chk一括文章記号.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C26一括文章記号, CStr(Chk一括文章記号.Checked), False)
         '一括処理-特殊文字２
-        Call ZCCOMMON.C_XML_Write("一括記号", CStr(Chk一括記号.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C27一括記号, CStr(Chk一括記号.Checked), False)
         '一括処理-スペース
-        Call ZCCOMMON.C_XML_Write("一括スペース", CStr(Chk一括スペース.Checked), False)
+        Call ZCCOMMON.C_XML_Write(Ps.C28一括スペース, CStr(Chk一括スペース.Checked), False)
 
         '一括処理Ｂ
         If Rdb一括小大.Checked = True Then
-            Call ZCCOMMON.C_XML_Write("一括B処理", "1", True)
+            Call ZCCOMMON.C_XML_Write(Ps.C29一括B処理, "1", True)
         ElseIf Rdb一括文字先頭.Checked = True Then
-            Call ZCCOMMON.C_XML_Write("一括B処理", "2", True)
+            Call ZCCOMMON.C_XML_Write(Ps.C29一括B処理, "2", True)
         Else
-            Call ZCCOMMON.C_XML_Write("一括B処理", "0", True)
+            Call ZCCOMMON.C_XML_Write(Ps.C29一括B処理, "0", True)
         End If
 
 #End Region
@@ -350,15 +350,15 @@ Partial Public Class Frm0000MAIN
         Dim strBKPath As String
         Dim objFI As FileInfo
         Try
-            If ZCCOMMON.C_Set_Get("自動削除") = "True" Then
+            If ZCCOMMON.C_Set_Get(Ps.C0W自動削除) = "True" Then
                 objAryBk = Nothing
                 strBKPath = ""
                 objFI = Nothing
-                Select Case ZCCOMMON.C_Set_Get("バックアップ")
+                Select Case ZCCOMMON.C_Set_Get(Ps.C0Aバックアップ)
                     ' These values scan no folder, so nothing is deleted.
                     Case "False", "0", "2"
                     Case "3"
-                        strBKPath = ZCCOMMON.C_Set_Get("バックアップフォルダ")
+                        strBKPath = ZCCOMMON.C_Set_Get(Ps.C0Bバックアップフォルダ)
                         If Directory.Exists(strBKPath) = True Then
                             ' Directory.Exists returned True, so the path is not empty here.
                             If strBKPath.Substring(strBKPath.Length - 1, 1) <> "\" Then
@@ -379,7 +379,7 @@ Partial Public Class Frm0000MAIN
                     Pgb処理.Visible = True
                     ' Parsed with the current culture. A non-numeric value throws and is reported
                     ' by the Catch below, and no backup is deleted.
-                    Dim objTMPdbl As Object = Double.Parse(ZCCOMMON.C_Set_Get("自動削除日"))
+                    Dim objTMPdbl As Object = Double.Parse(ZCCOMMON.C_Set_Get(Ps.C0X自動削除日))
                     Call S_ラベル_Disp("バックアップフォルダ内を検索中…")
                     For Each strFl As String In objAryBk
                         objFI = New FileInfo(strFl)
@@ -593,12 +593,12 @@ Partial Public Class Frm0000MAIN
     Private Sub Tsmファイル追加_Click(sender As Object, e As EventArgs)
         Dim objFF As FileInfo
         Try
-            OpenFileDialog1.InitialDirectory = ZCCOMMON.C_Set_Get("フォルダパス")
+            OpenFileDialog1.InitialDirectory = ZCCOMMON.C_Set_Get(Ps.C02フォルダパス)
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Pflg処理 = True
                 objFF = New FileInfo(OpenFileDialog1.FileName)
                 ' The folder of the first chosen file becomes the next InitialDirectory.
-                Call ZCCOMMON.C_XML_Write("フォルダパス", objFF.DirectoryName, False)
+                Call ZCCOMMON.C_XML_Write(Ps.C02フォルダパス, objFF.DirectoryName, False)
 
                 Pgb処理.Maximum = OpenFileDialog1.FileNames.Length
                 Pgb処理.Value = 0

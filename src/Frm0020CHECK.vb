@@ -196,14 +196,14 @@ Public Class Frm0020CHECK
         Try
             ' A missing, non-numeric or out-of-range stored index throws, and the selection falls
             ' back to the first encoding.
-            Me.Cmb読込エンコード.SelectedIndex = Integer.Parse(C_Set_Get("読込エンコード"))
+            Me.Cmb読込エンコード.SelectedIndex = Integer.Parse(C_Set_Get(Ps.C05読込エンコード))
         Catch ex As Exception
             Me.Cmb読込エンコード.SelectedIndex = 0
         End Try
         Try
             ' Cmb書込エンコード_SelectedIndexChanged is wired with Handles, so this assignment also
             ' writes the value back to the settings.
-            Me.Cmb書込エンコード.SelectedIndex = Integer.Parse(C_Set_Get("書込エンコード"))
+            Me.Cmb書込エンコード.SelectedIndex = Integer.Parse(C_Set_Get(Ps.C06書込エンコード))
         Catch ex As Exception
             Me.Cmb書込エンコード.SelectedIndex = 0
         End Try
@@ -325,7 +325,7 @@ Public Class Frm0020CHECK
 
         ' The IME mode is saved as its integer value when leaving Rxt後 and restored in Rxt後_Enter.
         ' An empty setting keeps the designer value NoControl.
-        C_XML_Write("IMEモード", CInt(rtb.ImeMode).ToString, False)
+        C_XML_Write(Ps.C08IMEモード, CInt(rtb.ImeMode).ToString, False)
 
     End Sub
     '-------------------------------------------------------------------------------
@@ -340,8 +340,8 @@ Public Class Frm0020CHECK
 
         Dim rtb As RichTextBox = CType(sender, RichTextBox)
 
-        If C_Set_Get("IMEモード") <> "" Then
-            rtb.ImeMode = CType(CInt(C_Set_Get("IMEモード")), ImeMode)
+        If C_Set_Get(Ps.C08IMEモード) <> "" Then
+            rtb.ImeMode = CType(CInt(C_Set_Get(Ps.C08IMEモード)), ImeMode)
         End If
         ' This marks Rxt後 as the box whose caret drives the candidate buttons; Rxt前_Enter sets it
         ' back to 0.
@@ -710,7 +710,7 @@ Public Class Frm0020CHECK
     ' NO   年月日      担当    修正内容
     '-------------------------------------------------------------------------------
     Private Sub Cmb書込エンコード_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmb書込エンコード.SelectedIndexChanged
-        C_XML_Write("書込エンコード", Cmb書込エンコード.SelectedIndex.ToString, False)
+        C_XML_Write(Ps.C06書込エンコード, Cmb書込エンコード.SelectedIndex.ToString, False)
     End Sub
 
     '-------------------------------------------------------------------------------

@@ -54,26 +54,26 @@ Public Class Frm9000SETTING
             ' If one value cannot be parsed, control jumps to the catch, and every label after it
             ' keeps its current colour.
             Lbl対象1.BackColor = System.Drawing.ColorTranslator.FromHtml( _
-                                                           C_Set_Get("パターン配色対象1"))
+                                                           C_Set_Get(Ps.C31パターン配色対象1))
             Lbl対象2.BackColor = System.Drawing.ColorTranslator.FromHtml( _
-                                                           C_Set_Get("パターン配色対象2"))
+                                                           C_Set_Get(Ps.C31パターン配色対象2))
             Lbl対象3.BackColor = System.Drawing.ColorTranslator.FromHtml( _
-                                                           C_Set_Get("パターン配色対象3"))
+                                                           C_Set_Get(Ps.C31パターン配色対象3))
             Lbl対象4.BackColor = System.Drawing.ColorTranslator.FromHtml( _
-                                                           C_Set_Get("パターン配色対象4"))
+                                                           C_Set_Get(Ps.C31パターン配色対象4))
             Lbl対象5.BackColor = System.Drawing.ColorTranslator.FromHtml( _
-                                                           C_Set_Get("パターン配色対象5"))
+                                                           C_Set_Get(Ps.C31パターン配色対象5))
 
             Lbl置換1.BackColor = System.Drawing.ColorTranslator.FromHtml( _
-                                                           C_Set_Get("パターン配色置換1"))
+                                                           C_Set_Get(Ps.C32パターン配色置換1))
             Lbl置換2.BackColor = System.Drawing.ColorTranslator.FromHtml( _
-                                                           C_Set_Get("パターン配色置換2"))
+                                                           C_Set_Get(Ps.C32パターン配色置換2))
             Lbl置換3.BackColor = System.Drawing.ColorTranslator.FromHtml( _
-                                                           C_Set_Get("パターン配色置換3"))
+                                                           C_Set_Get(Ps.C32パターン配色置換3))
             Lbl置換4.BackColor = System.Drawing.ColorTranslator.FromHtml( _
-                                                           C_Set_Get("パターン配色置換4"))
+                                                           C_Set_Get(Ps.C32パターン配色置換4))
             Lbl置換5.BackColor = System.Drawing.ColorTranslator.FromHtml( _
-                                                           C_Set_Get("パターン配色置換5"))
+                                                           C_Set_Get(Ps.C32パターン配色置換5))
         Catch ex As Exception
             Call ZCMESSAGE.M_Msg("Cその他", ex.ToString(), System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
@@ -83,7 +83,7 @@ Public Class Frm9000SETTING
 #Region "処理 バックアップ"
     Private Sub S_バックアップ_SHOW()
         Try
-            Dim P結果 = C_Set_Get("バックアップ")
+            Dim P結果 = C_Set_Get(Ps.C0Aバックアップ)
             ' A stored "False" is treated the same as "0". Any other unrecognised value, or none,
             ' selects option 1.
             If P結果 = "False" OrElse P結果 = "0" Then
@@ -95,19 +95,19 @@ Public Class Frm9000SETTING
             Else
                 Rdbバックアップ1.Checked = True
             End If
-            Txtバックアップフォルダ.Text = C_Set_Get("バックアップフォルダ")
+            Txtバックアップフォルダ.Text = C_Set_Get(Ps.C0Bバックアップフォルダ)
             ' This is called directly because CheckedChanged does not fire when the radio button
             ' that gets checked was already checked, as Rdbバックアップ0 is at design time.
             Call S_Txtバックアップフォルダ_Enabled()  ' Enabled設定
-            If C_Set_Get("自動削除") = "True" Then
+            If C_Set_Get(Ps.C0W自動削除) = "True" Then
                 Chk自動削除.Checked = True
             Else
                 Chk自動削除.Checked = False
             End If
 
             ' Text that is not numeric is shown as the default of 90 days.
-            Txt自動削除日.Text = IIf(IsNumeric(C_Set_Get("自動削除日")), _
-                                              C_Set_Get("自動削除日"), _
+            Txt自動削除日.Text = IIf(IsNumeric(C_Set_Get(Ps.C0X自動削除日)), _
+                                              C_Set_Get(Ps.C0X自動削除日), _
                                               "90")
         Catch ex As Exception
             Call ZCMESSAGE.M_Msg("Cその他", ex.ToString, System.Reflection.MethodBase.GetCurrentMethod().Name)
@@ -119,18 +119,18 @@ Public Class Frm9000SETTING
     Private Sub S_起動_SHOW()
         Try
             ' Any value other than "False", including a missing one, leaves the box checked.
-            If C_Set_Get("前回対象ファイル") = "False" Then
+            If C_Set_Get(Ps.C0D前回対象ファイル) = "False" Then
                 Chk前回対象ファイル.Checked = False
             Else
                 Chk前回対象ファイル.Checked = True
             End If
             ' Only "-1" means off. Any other value, including the "" written on OK, means on.
-            If C_Set_Get("前回タブ") = "-1" Then
+            If C_Set_Get(Ps.C0E前回タブ) = "-1" Then
                 Chk前回タブ.Checked = False
             Else
                 Chk前回タブ.Checked = True
             End If
-            If C_Set_Get("フォルダパス") = "-1" Then
+            If C_Set_Get(Ps.C02フォルダパス) = "-1" Then
                 Chk前回フォルダパス.Checked = False
             Else
                 Chk前回フォルダパス.Checked = True
@@ -182,18 +182,18 @@ Public Class Frm9000SETTING
             ' empty list gives "".
             PTStr拡張子 = PTStr拡張子 & P1行 & "/"
         Next
-        C_XML_Write("拡張子", PTStr拡張子, False)
+        C_XML_Write(Ps.C01拡張子, PTStr拡張子, False)
         S_拡張子_Set()
 
         ' タブ[バックアップ]
         If Rdbバックアップ0.Checked = True Then
-            C_XML_Write("バックアップ", "0", False)
+            C_XML_Write(Ps.C0Aバックアップ, "0", False)
         ElseIf Rdbバックアップ1.Checked = True Then
-            C_XML_Write("バックアップ", "1", False)
+            C_XML_Write(Ps.C0Aバックアップ, "1", False)
         ElseIf Rdbバックアップ2.Checked = True Then
-            C_XML_Write("バックアップ", "2", False)
+            C_XML_Write(Ps.C0Aバックアップ, "2", False)
         ElseIf Rdbバックアップ3.Checked = True Then
-            C_XML_Write("バックアップ", "3", False)
+            C_XML_Write(Ps.C0Aバックアップ, "3", False)
             ' The check runs only for option 3. An empty path also fails Directory.Exists.
             If Txtバックアップフォルダ.Text = "" Or System.IO.Directory.Exists(Txtバックアップフォルダ.Text) = False Then
                 Call ZCMESSAGE.M_Msg("Eその他", "バックアップの指定フォルダがありません。" & vbCrLf & "設定しなおして下さい。", "")
@@ -205,27 +205,27 @@ Public Class Frm9000SETTING
         End If
         ' The folder is saved for every option, so a path typed earlier is kept when another
         ' option is chosen.
-        C_XML_Write("バックアップフォルダ", Txtバックアップフォルダ.Text, False)
+        C_XML_Write(Ps.C0Bバックアップフォルダ, Txtバックアップフォルダ.Text, False)
         If Chk前回タブ.Checked Then
             ' On is stored as "" and off as "-1", matching what S_起動_SHOW reads.
-            C_XML_Write("前回タブ", "", False)
+            C_XML_Write(Ps.C0E前回タブ, "", False)
         Else
-            C_XML_Write("前回タブ", "-1", False)
+            C_XML_Write(Ps.C0E前回タブ, "-1", False)
         End If
         If Chk前回対象ファイル.Checked Then
-            C_XML_Write("前回対象ファイル", "True", False)
+            C_XML_Write(Ps.C0D前回対象ファイル, "True", False)
         Else
-            C_XML_Write("前回対象ファイル", "False", False)
+            C_XML_Write(Ps.C0D前回対象ファイル, "False", False)
         End If
         If Chk前回フォルダパス.Checked Then
-            C_XML_Write("フォルダパス", "", False)
+            C_XML_Write(Ps.C02フォルダパス, "", False)
         Else
-            C_XML_Write("フォルダパス", "-1", False)
+            C_XML_Write(Ps.C02フォルダパス, "-1", False)
         End If
         If Chk自動削除.Checked = True Then
-            C_XML_Write("自動削除", "True", False)
+            C_XML_Write(Ps.C0W自動削除, "True", False)
         Else
-            C_XML_Write("自動削除", "False", False)
+            C_XML_Write(Ps.C0W自動削除, "False", False)
         End If
 
 
@@ -233,23 +233,23 @@ Public Class Frm9000SETTING
         ' The TextChanged handler keeps this text a whole number, so a leading zero is dropped.
         ' For example, "0090" is saved as "90".
         If Int32.TryParse(Txt自動削除日.Text, Int自動削除日) Then
-            C_XML_Write("自動削除日", Int自動削除日.ToString, False)
+            C_XML_Write(Ps.C0X自動削除日, Int自動削除日.ToString, False)
         Else
-            C_XML_Write("自動削除日", "90", False)
+            C_XML_Write(Ps.C0X自動削除日, "90", False)
         End If
 
         'タブ[色]
-        C_XML_Write("パターン配色対象1", System.Drawing.ColorTranslator.ToHtml(Lbl対象1.BackColor), False)
-        C_XML_Write("パターン配色対象2", System.Drawing.ColorTranslator.ToHtml(Lbl対象2.BackColor), False)
-        C_XML_Write("パターン配色対象3", System.Drawing.ColorTranslator.ToHtml(Lbl対象3.BackColor), False)
-        C_XML_Write("パターン配色対象4", System.Drawing.ColorTranslator.ToHtml(Lbl対象4.BackColor), False)
-        C_XML_Write("パターン配色対象5", System.Drawing.ColorTranslator.ToHtml(Lbl対象5.BackColor), False)
-        C_XML_Write("パターン配色置換1", System.Drawing.ColorTranslator.ToHtml(Lbl置換1.BackColor), False)
-        C_XML_Write("パターン配色置換2", System.Drawing.ColorTranslator.ToHtml(Lbl置換2.BackColor), False)
-        C_XML_Write("パターン配色置換3", System.Drawing.ColorTranslator.ToHtml(Lbl置換3.BackColor), False)
-        C_XML_Write("パターン配色置換4", System.Drawing.ColorTranslator.ToHtml(Lbl置換4.BackColor), False)
+        C_XML_Write(Ps.C31パターン配色対象1, System.Drawing.ColorTranslator.ToHtml(Lbl対象1.BackColor), False)
+        C_XML_Write(Ps.C31パターン配色対象2, System.Drawing.ColorTranslator.ToHtml(Lbl対象2.BackColor), False)
+        C_XML_Write(Ps.C31パターン配色対象3, System.Drawing.ColorTranslator.ToHtml(Lbl対象3.BackColor), False)
+        C_XML_Write(Ps.C31パターン配色対象4, System.Drawing.ColorTranslator.ToHtml(Lbl対象4.BackColor), False)
+        C_XML_Write(Ps.C31パターン配色対象5, System.Drawing.ColorTranslator.ToHtml(Lbl対象5.BackColor), False)
+        C_XML_Write(Ps.C32パターン配色置換1, System.Drawing.ColorTranslator.ToHtml(Lbl置換1.BackColor), False)
+        C_XML_Write(Ps.C32パターン配色置換2, System.Drawing.ColorTranslator.ToHtml(Lbl置換2.BackColor), False)
+        C_XML_Write(Ps.C32パターン配色置換3, System.Drawing.ColorTranslator.ToHtml(Lbl置換3.BackColor), False)
+        C_XML_Write(Ps.C32パターン配色置換4, System.Drawing.ColorTranslator.ToHtml(Lbl置換4.BackColor), False)
         ' This last write is the only one that passes True.
-        C_XML_Write("パターン配色置換5", System.Drawing.ColorTranslator.ToHtml(Lbl置換5.BackColor), True)
+        C_XML_Write(Ps.C32パターン配色置換5, System.Drawing.ColorTranslator.ToHtml(Lbl置換5.BackColor), True)
         Me.Close()
     End Sub
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click

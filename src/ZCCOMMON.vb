@@ -539,7 +539,7 @@ L_Err:
 
             ' The setting is stored as text, so target files are skipped only when it is exactly
             ' "False". PstrFile then stays Nothing and no F elements are written.
-            If C_Set_Get("前回対象ファイル") <> "False" Then
+            If C_Set_Get(Ps.C0D前回対象ファイル) <> "False" Then
                 IntStrPTsCount = 0
                 For Each itrow In Frm0000MAIN.Lsv対象.Items
                     ReDim Preserve PstrFile(IntStrPTsCount)
