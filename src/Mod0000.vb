@@ -1534,27 +1534,15 @@ Module Mod0000
     End Function
     '●全角半角変換
     Private Function F_全角半角_CHANGE(ByVal m As System.Text.RegularExpressions.Match) As String
-        Dim Str置換前 As String = m.Value
-
-        Str置換前 = StrConv(Str置換前, VbStrConv.Narrow)
-
-        Return Str置換前
+        Return StrConv(m.Value, VbStrConv.Narrow)
     End Function
     '●小文字大文字変換
     Private Function F_小大_CHANGE(ByVal m As System.Text.RegularExpressions.Match) As String
-        Dim Str置換前 As String = m.Value
-
-        Str置換前 = Str置換前.ToUpper
-
-        Return Str置換前
+        Return m.Value.ToUpper
     End Function
     '●大文字小文字変換
     Private Function F_大小_CHANGE(ByVal m As System.Text.RegularExpressions.Match) As String
-        Dim Str置換前 As String = m.Value
-
-        Str置換前 = Str置換前.ToLower
-
-        Return Str置換前
+        Return m.Value.ToLower
     End Function
     '●単語頭変換
     Private Function F_単語頭_CHANGE(ByVal m As System.Text.RegularExpressions.Match) As String
