@@ -2,7 +2,7 @@ Imports System.IO
 
 Module PreviewTests
 
-    ''' <summary>Job 6: selecting a file previews it with its matches highlighted; 次候補/前候補 move between them; the menu hides the pane.</summary>
+    ''' <summary>Selecting a file previews it with its matches highlighted; 次候補/前候補 move between them; the menu hides the pane.</summary>
     Public Sub PreviewHighlightsMatchesAndMovesBetweenThem()
         Dim dir As String = TempDir()
         Dim a As String = Path.Combine(dir, "a.txt")
@@ -28,7 +28,7 @@ Module PreviewTests
                  End Sub)
     End Sub
 
-    ''' <summary>Job 12: a result row shows its place in the preview; テキスト出力 writes the list as CSV.</summary>
+    ''' <summary>A result row shows its place in the preview; テキスト出力 writes the list as CSV.</summary>
     Public Sub ResultRowShowsPlaceAndListIsExported()
         Dim dir As String = TempDir()
         Dim a As String = Path.Combine(dir, "a.txt")
@@ -57,7 +57,7 @@ Module PreviewTests
                  """" & a & """,""2"",""5"",""9"",""5"",""9"",""two one""" & vbCrLf, File.ReadAllText(csv, Text.Encoding.GetEncoding(932)), "exported list in the write encoding, Shift_JIS")
     End Sub
 
-    ''' <summary>Job 20: over 100 highlights the cancel window appears, and its キャンセル stops the highlighting.</summary>
+    ''' <summary>Past 100 highlights, the cancel window appears, and its キャンセル stops the highlighting.</summary>
     Public Sub CancelStopsLongHighlighting()
         Dim dir As String = TempDir()
         Dim a As String = Path.Combine(dir, "a.txt")

@@ -3,7 +3,7 @@ Imports System.Reflection
 
 Module ReplaceTests
 
-    ''' <summary>Job 8: 置換 asks per file in Frm0020CHECK, backs the file up, then writes it.</summary>
+    ''' <summary>置換 asks per file in Frm0020CHECK, backs the file up, then writes it.</summary>
     Public Sub ReplaceAsksPerFileBacksUpAndWrites()
         Dim dir As String = TempDir()
         Dim a As String = Path.Combine(dir, "a.txt")
@@ -35,7 +35,7 @@ Module ReplaceTests
         AreEqual("置換対象ファイル 1 個" & vbCrLf & "置換対象 2 件に対して置換を実行しました。", Messages.Last(), "summary")
     End Sub
 
-    ''' <summary>Job 9: tab 一括置換 turns full-width letters into half-width ones, after one question.</summary>
+    ''' <summary>Tab 一括置換 turns full-width letters into half-width ones, after one question.</summary>
     Public Sub BatchConvertsFullWidthLetters()
         Dim dir As String = TempDir()
         Dim a As String = Path.Combine(dir, "a.txt")
@@ -51,7 +51,7 @@ Module ReplaceTests
     End Sub
 
     ''' <summary>
-    ''' Job 10: tab パターン置換 shows the saved 有効 states, a click on 有効 flips the box, and the
+    ''' Tab パターン置換 shows the saved 有効 states, a click on 有効 flips the box, and the
     ''' enabled rows are applied in grid order after ↑, which recounts the previewed file. A
     ''' multi-line replacement, confirmed in Frm0020CHECK, is written as its after pane shows it.
     ''' </summary>
@@ -97,7 +97,7 @@ Module ReplaceTests
         AreEqual("a" & vbCrLf & "bya" & vbCrLf & "b", File.ReadAllText(a), "both X replaced by the two-line text")
     End Sub
 
-    ''' <summary>Job 11: searched strings fill the history combo, newest first; choosing one refills the box; Delete removes it.</summary>
+    ''' <summary>Searched strings fill the history combo, newest first; choosing one refills the box; Delete removes it.</summary>
     Public Sub HistoryRefillsBoxAndDeletes()
         Dim dir As String = TempDir()
         Dim a As String = Path.Combine(dir, "a.txt")

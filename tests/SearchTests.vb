@@ -2,7 +2,7 @@ Imports System.IO
 
 Module SearchTests
 
-    ''' <summary>Job 7: 検索 on tab 文字列置換 counts the matches of each checked file and lists them.</summary>
+    ''' <summary>検索 on tab 文字列置換 counts the matches of each checked file and lists them.</summary>
     Public Sub SearchCountsMatchesPerFileAndListsThem()
         Dim dir As String = TempDir()
         Dim a As String = Path.Combine(dir, "a.txt")

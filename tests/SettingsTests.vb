@@ -2,7 +2,7 @@ Imports System.IO
 
 Module SettingsTests
 
-    ''' <summary>Job 13: the オプション panel's choices take effect and are kept in the settings file.</summary>
+    ''' <summary>The オプション panel's choices take effect and are kept in the settings file.</summary>
     Public Sub OptionsPanelChoicesAreKept()
         WriteSettings()
         WithMain(Sub(frm)
@@ -24,7 +24,7 @@ Module SettingsTests
         Next
     End Sub
 
-    ''' <summary>Job 14: 設定 edits the preview extensions and the backup mode; 登録 saves them.</summary>
+    ''' <summary>設定 edits the preview extensions and the backup mode; 登録 saves them.</summary>
     Public Sub SettingsDialogSavesExtensionsAndBackupMode()
         WriteSettings()
         Dim done As Boolean = False
@@ -46,7 +46,7 @@ Module SettingsTests
         Assert(saved.Contains("<拡張子>" & PTStr拡張子Def & "/dat/</拡張子>") AndAlso saved.Contains("<バックアップ>2</バックアップ>"), "saved: " & saved)
     End Sub
 
-    ''' <summary>Job 15: closing saves the window and deletes backups older than the set days.</summary>
+    ''' <summary>Closing saves the window and deletes backups older than the set days.</summary>
     Public Sub CloseSavesWindowAndDeletesOldBackups()
         WriteSettings("自動削除", "True", "自動削除日", "7")
         Directory.CreateDirectory(PTstrAPPF & PTstrBKUP)
@@ -66,7 +66,7 @@ Module SettingsTests
     End Sub
 
     ''' <summary>
-    ''' Job 16: バックアップフォルダを表示 says when backups are off or the folder is missing. (An existing
+    ''' バックアップフォルダを表示 says when backups are off or the folder is missing. (An existing
     ''' folder goes to Process.Start, which Mono's shell execute can't hand to xdg-open here.)
     ''' </summary>
     Public Sub BackupFolderMenuReportsOffAndMissingFolder()
@@ -81,7 +81,7 @@ Module SettingsTests
                  End Sub)
     End Sub
 
-    ''' <summary>Job 19: バージョン情報 shows the program's name and version.</summary>
+    ''' <summary>バージョン情報 shows the program's name and version.</summary>
     Public Sub VersionDialogShowsNameAndVersion()
         WriteSettings()
         Dim shown As String = Nothing

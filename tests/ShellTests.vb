@@ -3,7 +3,7 @@ Imports System.Net
 
 Module ShellTests
 
-    ''' <summary>Job 17: 送る toggles the SendTo shortcut, written through CreateObject("WScript.Shell").</summary>
+    ''' <summary>送る toggles the SendTo shortcut, written through CreateObject("WScript.Shell").</summary>
     Public Sub SendToShortcutIsWrittenAndRemoved()
         WriteSettings()
         Dim lnk As String = Environment.GetFolderPath(Environment.SpecialFolder.SendTo) & "\" & PTstrAPPN & ".lnk"
@@ -16,7 +16,7 @@ Module ShellTests
                  End Sub)
     End Sub
 
-    ''' <summary>Job 18: ソフトウェアの更新 reads the feed and offers a newer version's page; 1.10 is newer than the tests' 1.9.</summary>
+    ''' <summary>ソフトウェアの更新 reads the feed and offers a newer version's page; 1.10 is newer than the tests' 1.9.</summary>
     Public Sub UpdateCheckOffersNewerVersion()
         WriteSettings()
         Using feed As New FeedStandIn("1.10.0.0")

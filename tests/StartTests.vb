@@ -3,7 +3,7 @@ Imports System.IO
 Module StartTests
 
     ''' <summary>
-    ''' Job 1: a copy of the program under another name (so the duplicate-instance check lets it
+    ''' A copy of the program under another name (so the duplicate-instance check lets it
     ''' start beside this runner) is started with two files on its command line. It finds no
     ''' settings file, reads the pattern file, and lists the last target file and both arguments.
     ''' </summary>

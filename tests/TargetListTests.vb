@@ -3,7 +3,7 @@ Imports System.Reflection
 
 Module TargetListTests
 
-    ''' <summary>Job 2: ファイル追加 adds the chosen files, only those with a preview extension while the filter is on.</summary>
+    ''' <summary>ファイル追加 adds the chosen files, only those with a preview extension while the filter is on.</summary>
     Public Sub AddFilesKeepsOnlyPreviewExtensions()
         Dim dir As String = TempDir()
         File.WriteAllText(Path.Combine(dir, "a.txt"), "a")
@@ -20,7 +20,7 @@ Module TargetListTests
                  End Sub)
     End Sub
 
-    ''' <summary>Job 3: フォルダ追加 adds every file below the chosen folder.</summary>
+    ''' <summary>フォルダ追加 adds every file below the chosen folder.</summary>
     Public Sub AddFolderAddsEveryFileBelow()
         Dim dir As String = TempDir()
         Directory.CreateDirectory(Path.Combine(dir, "sub"))
@@ -37,7 +37,7 @@ Module TargetListTests
                  End Sub)
     End Sub
 
-    ''' <summary>Job 4: files and folders dropped on the target list are added.</summary>
+    ''' <summary>Files and folders dropped on the target list are added.</summary>
     Public Sub DropAddsFilesAndFolders()
         Dim dir As String = TempDir()
         Directory.CreateDirectory(Path.Combine(dir, "sub"))
@@ -54,7 +54,7 @@ Module TargetListTests
                  End Sub)
     End Sub
 
-    ''' <summary>Job 5: 全選択/解除, the Delete key, クリア and the status-bar counts.</summary>
+    ''' <summary>全選択/解除, the Delete key, クリア and the status-bar counts.</summary>
     Public Sub TargetListSelectDeleteAndClear()
         Dim dir As String = TempDir()
         WriteSettings()
